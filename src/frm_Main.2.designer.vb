@@ -1,0 +1,55 @@
+Partial Class frm_Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents b_test_command As System.Windows.Forms.Button
+    Friend WithEvents o_mfg_model As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents device_list As System.Windows.Forms.ListBox
+    Friend WithEvents o_access_token As System.Windows.Forms.TextBox
+    Friend WithEvents o_device_name_hold As System.Windows.Forms.TextBox
+    Friend WithEvents o_device_identification As System.Windows.Forms.TextBox
+    Friend WithEvents o_device_mac_address As System.Windows.Forms.TextBox
+    Friend WithEvents o_device_type As System.Windows.Forms.TextBox
+    Friend WithEvents l_device_manufacturer As System.Windows.Forms.Label
+    Friend WithEvents o_mfg_make As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents o_command As System.Windows.Forms.ComboBox
+    Friend WithEvents o_command_list As System.Windows.Forms.ListBox
+    Friend WithEvents b_save_device As System.Windows.Forms.Button
+    Friend WithEvents b_download_device_commands As System.Windows.Forms.Button
+    Friend WithEvents o_uuid As System.Windows.Forms.TextBox
+    Friend WithEvents o_license_key As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents o_device_status As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents o_command_line As System.Windows.Forms.TextBox
+    Friend WithEvents b_copy_command As System.Windows.Forms.Button
+    Friend WithEvents p_device_information As System.Windows.Forms.Panel
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents p_device_command As System.Windows.Forms.Panel
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents p_device_status As System.Windows.Forms.Panel
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents l_key_invalid As System.Windows.Forms.Label
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents o_account_id As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents l_key_valid As System.Windows.Forms.Label
+    Friend WithEvents l_key_expired As System.Windows.Forms.Label
+    Friend WithEvents o_exe As System.Windows.Forms.TextBox
+    Friend WithEvents l_invalid_computer As System.Windows.Forms.Label
+    Friend WithEvents b_get_status As System.Windows.Forms.Button
+    Friend WithEvents my_mac_address As System.Windows.Forms.TextBox
+    Friend WithEvents o_serial_number As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents o_device_name As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents o_class As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents o_device_name_selected As System.Windows.Forms.TextBox
+    Friend WithEvents b_delete_device As System.Windows.Forms.Button
+    Friend WithEvents b_clear As System.Windows.Forms.Button
+    Friend WithEvents o_mfg_model_selected As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,351 @@
+#Region "Imports"
+
+Imports System
+Imports System.IO
+Imports System.Text
+Imports System.Security.Cryptography
+Imports System.Security.Permissions
+Imports Microsoft.VisualBasic
+Imports System.Collections.Generic
+Imports System.Management
+Imports System.Data.OleDb
+Imports System.Threading
+
+#End Region
+
+Partial Public Class osm_general1
+
+    ''' <summary>
+    ''' Rewrites device_file.xml from the o_event_list grid. It writes one outer row per distinct
+    ''' column-0 key, taken from the first grid row with that key, and nests child rows from every
+    ''' grid row that shares the key. The outer Catch swallows every error, so callers get no signal
+    ''' that the save failed.
+    ''' </summary>
+    Public Shared Sub save_action_xml()
+        Dim sINFO(9) As String
+        Dim sTempString As String
+        Dim t_str As String
+        Dim t_int As Integer
+        Dim i_int As Integer
+        Dim xWriter As Xml.XmlTextWriter
+        Dim xFile As String
+        Dim t_x As Integer
+        Dim t_total_event_cnt As String
+
+        ' The start and completion messages are logged only when LOG_LEVEL equals string-table
+        ' entry 22668.
+        If LOG_LEVEL = StringTable.GetString(22668) Then
+
+            log("", "save_action_xml: Start execution.")
+
+        End If
+
+        Try
+
+            t_total_event_cnt = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count
+
+            ' The old file is deleted before the new one is written, so a failure between here and
+            ' the swap leaves no device_file.xml. A failed delete is only logged.
+            If Dir(APPLICATION_XML_FILE_PATH & "device_file.xml") <> "" Then
+
+                Try
+
+                    Kill(APPLICATION_XML_FILE_PATH & "device_file.xml")
+
+                Catch ex As Exception
+
+                    log("", "save_action_xml: Existing device list file could not be deleted.")
+
+                End Try
+
+            End If
+
+            xFile = APPLICATION_XML_FILE_PATH & "device_file_new.xml"
+
+            form_clear:
+            ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items.Clear()
+
+            'Loop through existing rows from the device grid view
+            'adding each device key once to the 'Save List'
+            For t_x = 0 To ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count - 1
+
+                ' 0 means the key is not yet in the save list; the inner loop sets -1 on a match.
+                i_int = 0
+
+                t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value
+                ' Rows with an empty column 0 never reach the save list and are never written.
+                If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value <> "" Then
+
+                    For x_x = 0 To ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items.Count - 1
+
+                        If ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x) = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value Then
+
+                            t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value
+
+                            i_int = -1
+                            Exit For
+
+                        End If
+
+                    Next x_x
+
+                    If i_int = 0 Then
+
+                        t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value
+
+                        t_int = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items.Add(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value)
+
+                    End If
+
+                End If
+
+            Next t_x
+
+            ' A Nothing encoding makes XmlTextWriter write UTF-8 with no encoding attribute in the
+            ' declaration.
+            xWriter = New Xml.XmlTextWriter(xFile, Nothing)
+
+            xWriter.Indentation = 2
+            ' The Indentation of 2 takes effect only with Indented formatting.
+            xWriter.Formatting = Xml.Formatting.Indented
+
+            With xWriter
+                .WriteStartDocument()
+                .WriteStartElement("devices")
+                .WriteStartAttribute("xml_version")
+                .WriteString(XML_VERSION)
+                .WriteEndAttribute()
+
+                ' Save-list order decides the order of the outer rows in the file.
+                For x_x = 0 To ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items.Count - 1
+
+                    t_str = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x)
+
+                    ' A failure for one key is logged and the loop moves on to the next key after
+                    ' a one-second pause. Thread.Sleep blocks the calling thread for that second.
+                    Try
+
+                        ' Only the first grid row with this key writes the outer row; the Exit For
+                        ' below ends the search.
+                        For t_x = 0 To ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count - 1
+
+                            t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value
+
+                            If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value <> "" Then
+
+                                sTempString = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value & "-DEV-" & ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x)
+
+                                If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x) Then
+
+                                    .WriteStartElement("row")
+                                    ' In the outer row only event_key, title and device_id are
+                                    ' encrypted. Every encrypted field in this method uses the
+                                    ' same passPhrase, salt, hash, iterations, IV and key size.
+                                    .WriteElementString("event_key", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                    .WriteElementString("title", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(1, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                    .WriteElementString("device_id", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(2, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                    ' kilowatt is always written empty in the outer row, and
+                                    ' column 3 is never read.
+                                    .WriteElementString("kilowatt", "")
+                                    .WriteElementString("battery", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(4, t_x).Value)
+                                    .WriteElementString("state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(5, t_x).Value)
+                                    .WriteElementString("type", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(6, t_x).Value)
+                                    .WriteElementString("token", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(7, t_x).Value)
+                                    .WriteElementString("net_id", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(8, t_x).Value)
+                                    .WriteElementString("parent_id", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(9, t_x).Value)
+                                    .WriteElementString("online", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(10, t_x).Value)
+                                    .WriteElementString("dev_signal", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(11, t_x).Value)
+                                    .WriteElementString("mac_address", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(12, t_x).Value)
+
+                                    'Save the fields for individuals from inside the family.
+                                    For sub_family_member_x = 0 To ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count - 1
+
+                                        t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value
+
+                                        ' This scan covers all grid rows again, including the one
+                                        ' just written, so every row sharing the key can add a
+                                        ' child row. Those rows stay nested in the outer row until
+                                        ' the WriteEndElement after both scans.
+                                        If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value <> "" Then
+
+                                            t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value & "-DEV-" & ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x)
+
+                                            If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x) Then
+
+                                                t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(16, sub_family_member_x).Value
+
+                                                ' A child row from this scan is written only when
+                                                ' column 16 is non-empty. Its event_key comes from
+                                                ' column 15, not column 0.
+                                                If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(16, sub_family_member_x).Value <> "" Then
+
+                                                    .WriteStartElement("row")
+
+                                                    .WriteElementString("event_key", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(15, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    .WriteElementString("title", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(16, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    ' In child rows device_id is written unencrypted,
+                                                    ' unlike in the outer row.
+                                                    .WriteElementString("device_id", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(17, sub_family_member_x).Value)
+                                                    .WriteElementString("decription", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(18, sub_family_member_x).Value)
+                                                    .WriteElementString("kilowatt", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(19, sub_family_member_x).Value)
+                                                    .WriteElementString("battery", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(20, sub_family_member_x).Value)
+                                                    .WriteElementString("state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(21, sub_family_member_x).Value)
+
+                                                    .WriteEndElement()
+
+                                                End If
+
+                                            End If
+
+                                        End If
+
+                                    Next
+
+                                    ' This second scan covers the same rows and writes a separate
+                                    ' child row per match, gated on column 26. One grid row can
+                                    ' therefore produce two child rows.
+                                    For sub_family_member_x = 0 To ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count - 1
+
+                                        t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value
+
+                                        If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value <> "" Then
+
+                                            t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value & "-DEV-" & ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x)
+
+                                            If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x) Then
+
+                                                t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(25, sub_family_member_x).Value
+
+                                                ' The gate is column 26 (online), while parent_id
+                                                ' below comes from column 25.
+                                                If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(26, sub_family_member_x).Value <> "" Then
+
+                                                    .WriteStartElement("row")
+
+                                                    .WriteElementString("parent_id", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(25, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    .WriteElementString("online", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(26, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+
+                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(27, sub_family_member_x).Value
+                                                    .WriteElementString("dev_signal", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(27, sub_family_member_x).Value)
+                                                    '
+                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(28, sub_family_member_x).Value
+                                                    ' operation_mode is written again further down from
+                                                    ' column 33, so this element carries two children of
+                                                    ' that name.
+                                                    .WriteElementString("operation_mode", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(28, sub_family_member_x).Value)
+                                                    '
+                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(29, sub_family_member_x).Value
+                                                    .WriteElementString("temperature", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(29, sub_family_member_x).Value)
+                                                    '
+                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(30, sub_family_member_x).Value
+                                                    .WriteElementString("fan_mode", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(30, sub_family_member_x).Value)
+                                                    .WriteElementString("GDO-Terminal", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(31, sub_family_member_x).Value)
+                                                    .WriteElementString("set_temperature", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(32, sub_family_member_x).Value)
+                                                    '
+                                                    .WriteElementString("operation_mode", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(33, sub_family_member_x).Value)
+                                                    '
+                                                    .WriteElementString("current_temperature", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(34, sub_family_member_x).Value)
+                                                    .WriteElementString("fahrenheit", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(35, sub_family_member_x).Value)
+                                                    .WriteElementString("slot", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(36, sub_family_member_x).Value)
+                                                    .WriteElementString("magnetic_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(37, sub_family_member_x).Value)
+                                                    .WriteElementString("online_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(38, sub_family_member_x).Value)
+                                                    .WriteElementString("loradev_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(39, sub_family_member_x).Value)
+                                                    .WriteElementString("innala_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(40, sub_family_member_x).Value)
+                                                    .WriteElementString("fault", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(41, sub_family_member_x).Value)
+                                                    .WriteElementString("door_left", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(42, sub_family_member_x).Value)
+                                                    .WriteElementString("door_right", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(43, sub_family_member_x).Value)
+                                                    .WriteElementString("state_fault", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(44, sub_family_member_x).Value)
+                                                    '
+                                                    .WriteElementString("mac_address", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(45, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    '
+                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(45, sub_family_member_x).Value
+                                                    .WriteElementString("blue_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(46, sub_family_member_x).Value)
+                                                    .WriteElementString("green_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(47, sub_family_member_x).Value)
+                                                    .WriteElementString("red_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(48, sub_family_member_x).Value)
+                                                    '
+                                                    .WriteElementString("color_temp", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(49, sub_family_member_x).Value)
+                                                    '
+                                                    .WriteElementString("bright", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(50, sub_family_member_x).Value)
+                                                    '
+                                                    .WriteElementString("online_yolink", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(51, sub_family_member_x).Value)
+                                                    '
+                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(52, sub_family_member_x).Value
+                                                    ' In this child row parent_id, online, mac_address,
+                                                    ' location and lock_state are encrypted; the other
+                                                    ' fields are plain text.
+                                                    .WriteElementString("location", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(52, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    '
+                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(53, t_x).Value
+                                                    .WriteElementString("lock_state", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(53, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+
+                                                    .WriteEndElement()
+
+                                                End If
+
+                                            End If
+
+                                        End If
+
+                                    Next
+
+                                    ' The outer row closes only after both child scans, so all
+                                    ' child rows are nested inside it.
+                                    .WriteEndElement()
+
+                                    Exit For
+
+                                End If
+
+                            End If
+
+                        Next t_x
+
+                    Catch ex As Exception
+
+                        log("", "save_action_xml: Event key not found for {0}")
+
+                        Thread.Sleep(1000)
+
+                    End Try
+
+                Next x_x
+
+                .WriteEndDocument()
+                .Close()
+
+                Try
+
+                    ' This runs after Close, so the writer no longer holds the file. xFile is the
+                    ' same path as device_file_new.xml, so this Rename moves the new file to
+                    ' device_file.xml. It throws if device_file.xml still exists, which happens
+                    ' when the delete near the top failed.
+                    Rename(APPLICATION_XML_FILE_PATH & "device_file_new.xml", APPLICATION_XML_FILE_PATH & "device_file.xml")
+
+                    Rename(xFile, APPLICATION_XML_FILE_PATH & "device_file_new.xml")
+
+                    Kill(APPLICATION_XML_FILE_PATH & "device_file.xml")
+
+                Catch ex As Exception
+
+                    ' Any exception in the swap lands here and moves device_file.xml back to the
+                    ' _new name. An exception from this Rename is caught by the outer Try.
+                    Rename(APPLICATION_XML_FILE_PATH & "device_file.xml", APPLICATION_XML_FILE_PATH & "device_file_new.xml")
+
+                End Try
+
+            End With
+
+        Catch ex As Exception
+
+        End Try
+
+        ' This is also reached when the save failed, since the outer Catch is empty.
+        If LOG_LEVEL = StringTable.GetString(22668) Then
+
+            log("", "save_action_xml: Completed execution.")
+
+        End If
+
+    End Sub
+
+End Class

@@ -1,0 +1,154 @@
+Imports System.Threading
+Imports ApiClient.AppHost.Data2.DeviceTables
+Partial Public Class osm_general1
+    ''' <summary>
+    ''' Writes the settings rows to pth\saved_configuration.xml. Any failure is logged and
+    ''' swallowed, so the caller never sees an error.
+    ''' </summary>
+    Public Shared Sub save_configuration_xml(pth As String)
+        Dim file_name As String = "saved_configuration.xml"
+        If LOG_LEVEL = "TRACE" Then log("", "save_configuration_xml")
+        Try
+            ' Passing Nothing as the encoding makes the writer emit UTF-8.
+            Dim z1 As System.Xml.XmlTextWriter = New System.Xml.XmlTextWriter(pth & "\" & file_name, Nothing)
+            z1.Indentation = 2
+            z1.Formatting = System.Xml.Formatting.Indented
+            z1.WriteStartDocument()
+            z1.WriteStartElement("configuration")
+            z1.WriteStartAttribute("version")
+            z1.WriteString(XML_VERSION)
+            z1.WriteEndAttribute()
+
+            z1.WriteStartElement("user_config")
+
+            ' The element names below are the stored format, so renaming one changes what the file
+            ' holds. Only the rows listed are written. Rows 2, 8 to 10, 12, 13, 24 and 26 are left
+            ' out.
+            z1.WriteElementString("changed", o_user_config(0, 0).Value)
+            ' Every encrypted field uses the same pass phrase, salt, hash, iteration count, init
+            ' vector and key size. Changing any of these leaves values written earlier unreadable.
+            Dim crypto_value As String = o_user_config(1, 0).Value
+            '--- pw 
+            z1.WriteElementString("a09", RijndaelSimple.Encrypt(o_user_config(1, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("use_gps", o_user_config(3, 0).Value)
+            If o_user_config(3, 0).Value.Trim = "TRACE" Then log("", "not using gps")
+            z1.WriteElementString("com_port", RijndaelSimple.Encrypt(o_user_config(4, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("use_load_bitmap", o_user_config(5, 0).Value)
+            z1.WriteElementString("split_bitmap_drive_letter", RijndaelSimple.Encrypt(o_user_config(6, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("bitmap_name", RijndaelSimple.Encrypt(o_user_config(7, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("unit_type", o_user_config(11, 0).Value)
+            z1.WriteElementString("splitting_method", RijndaelSimple.Encrypt(o_user_config(14, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("post_processing_method", o_user_config(15, 0).Value)
+            z1.WriteElementString("esp_type", o_user_config(16, 0).Value)
+            Dim saveso3 As String = o_user_config(17, 0).Value
+            z1.WriteElementString("wifi_mode", o_user_config(17, 0).Value)
+            z1.WriteElementString("access_point_mode", o_user_config(18, 0).Value)
+            z1.WriteElementString("access_point_infrastructure", o_user_config(19, 0).Value)
+            z1.WriteElementString("allow_innbf87o_user_config", o_user_config(20, 0).Value)
+            z1.WriteElementString("encrypt_network", o_user_config(21, 0).Value)
+            z1.WriteElementString("ESP_SLAVE_grbl_post_processing", o_user_config(22, 0).Value) ' ESP_SLAVE_grbl_post_processing
+            z1.WriteElementString("special_reset", o_user_config(23, 0).Value)
+            z1.WriteElementString("external_split", o_user_config(25, 0).Value)
+            z1.WriteElementString("thc_connection", o_user_config(27, 0).Value)
+            z1.WriteElementString("lifter_direction", o_user_config(28, 0).Value)
+            z1.WriteElementString("xy_axis_speed", o_user_config(29, 0).Value)
+            z1.WriteElementString("z_axis_speed", o_user_config(30, 0).Value)
+
+            Dim save_so31 As String = o_user_config(31, 0).Value
+            z1.WriteElementString("config_start_up_file", RijndaelSimple.Encrypt(o_user_config(31, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("com_startup_script", RijndaelSimple.Encrypt(o_user_config(32, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("com_shutdown_script", RijndaelSimple.Encrypt(o_user_config(33, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("esp_slave_grbl_start_nologo", RijndaelSimple.Encrypt(o_user_config(34, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("esp_slave_grbl_start_version", RijndaelSimple.Encrypt(o_user_config(35, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+
+            z1.WriteElementString("gcode_max_line_buffer_size", RijndaelSimple.Encrypt(o_user_config(36, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("com_receive_timeout", RijndaelSimple.Encrypt(o_user_config(37, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("routing_channel", o_user_config(38, 0).Value)
+            z1.WriteElementString("jog_cancel_pause", RijndaelSimple.Encrypt(o_user_config(39, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("auto_lift_feedback", RijndaelSimple.Encrypt(o_user_config(40, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            ' This closes user_config. The next call closes configuration.
+            z1.WriteEndElement()
+
+            z1.WriteEndElement()
+            z1.WriteEndDocument()
+            z1.Close()
+        Catch ex As Exception
+            log("", "unable to write configuration file")
+            Thread.Sleep(500)
+        End Try
+        If LOG_LEVEL = "TRACE" Then log("", "exit save_configuration_xml")
+    End Sub
+    ''' <summary>
+    ''' restores last good saved file
+    ''' or saves last good file
+    ''' </summary>
+    ''' <returns> -1 = copied a file, 0 = did nothing</returns>
+    Public Shared Function last_good_xml(cmd As String, fle As String)
+        ' Returns -1 only when a copy was made. A missing source file, an unrecognised cmd or any
+        ' exception all give 0.
+        Dim retval As Integer
+        Try
+            retval = 0
+            Dim dirname As String = APPLICATION_XML_FILE_PATH & "\" & fle
+
+            ' The backup sits in the same folder with a "lastgood." prefix. For example, fle
+            ' "a.xml" gives "lastgood.a.xml".
+            Dim lggod As String = APPLICATION_XML_FILE_PATH & "\" & "lastgood."
+            lggod = lggod & fle
+
+            Select Case cmd
+                Case "save_last_good"
+                    ' Dir returns "" when the file does not exist, and then nothing is copied.
+                    ' FileCopy overwrites a target that already exists.
+                    If Dir(lggod) <> "" Then
+                        FileCopy(lggod, dirname)
+                        retval = -1
+                    End If
+
+                Case "restore_last_good"
+                    If Dir(dirname) <> "" Then
+                        FileCopy(dirname, lggod)
+                        retval = -1
+                    End If
+
+            End Select
+        Catch ex As Exception
+
+        End Try
+
+        Return retval
+    End Function
+    ''' <summary>
+    ''' Returns -1 (True) when every rule passes, else 0. result gets one CRLF-ended line per failed
+    ''' rule, so several problems are reported together.
+    ''' </summary>
+    Public Shared Function check_credentials(userid As String, password As String, ByRef result As String)
+        result = ""
+        ' Stored in an Integer, True becomes -1, which is the value callers receive.
+        Dim retval As Integer = True
+        If userid.Length < 6 Then
+            retval = False
+            result = result & "Userid must be minimum of 6 characters." & vbCrLf
+        End If
+        ' An empty ID has already failed the length check above, so it gets both messages. The
+        ' same holds for an empty password.
+        If userid = "" Then
+            retval = False
+            result = result & "No user ID provided." & vbCrLf
+        End If
+        If password.Length < 6 Then
+            retval = False
+            result = result & "Password must be minimum of 6 characters." & vbCrLf
+        End If
+        If password = "" Then
+            retval = False
+            result = result & "No password provided." & vbCrLf
+        End If
+        If userid = password Then
+            retval = False
+            result = result & "User and password are the same." & vbCrLf
+        End If
+        Return retval
+    End Function
+
+End Class
