@@ -229,6 +229,10 @@ Del:
         End Try
     End Sub
 
+    Shared Sub save_generic_file(ByVal value As Object, ByVal file_name As Object, ByVal file_path As Object, ByVal file_type As Object)
+        File.WriteAllText(file_path & "\" & file_name, value)
+    End Sub
+
     Shared Function check_special_characters(ByVal value)
         Try
             Dim ret_val As Integer = 0

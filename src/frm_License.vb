@@ -5,12 +5,12 @@ Public Class frm_License
         Me.Top = (My.Computer.Screen.WorkingArea.Height \ 2) - (Me.Height \ 2)
         Me.Left = (My.Computer.Screen.WorkingArea.Width \ 2) - (Me.Width \ 2)
 
-        o_account_id.Text = MainForm.o_account_id.Text
-        o_license_key.Text = MainForm.o_license_key.Text
+        o_account_id.Text = frm_Main.o_account_id.Text
+        o_license_key.Text = frm_Main.o_license_key.Text
         ' Opening this dialog re-runs the check, so it can lock the main window's panels.
         check_license_key() 'check the current user key
-        b_save_license_key.BackColor = MainForm.button_background_normal
-        b_close.BackColor = MainForm.button_background_normal
+        b_save_license_key.BackColor = frm_Main.button_background_normal
+        b_close.BackColor = frm_Main.button_background_normal
     End Sub
 
     Private Sub b_close_Click(sender As Object, e As EventArgs) Handles b_close.Click
@@ -26,13 +26,13 @@ Public Class frm_License
         check_license_key() 'check the current user key
         ' Settings are saved only after a valid result.
         If LICENSE_STATUS = -1 Then
-            MainForm.save_xml()
+            frm_Main.save_xml()
             MsgBox("License key has been renewed. Thank you for your support." & vbCrLf & vbCrLf & "You may now use the application.", vbInformation + vbOKOnly, "Thank You")
         Else
             MsgBox("License key is not valid.", vbInformation + vbOKOnly, "Save License Key")
         End If
 
-        b_save_license_key.BackColor = MainForm.button_background_normal
+        b_save_license_key.BackColor = frm_Main.button_background_normal
     End Sub
 
 
@@ -48,9 +48,9 @@ Public Class frm_License
 
         ' Panels are locked before the check and reopened only for status -1, so every other
         ' result, including codes not listed below, leaves them locked.
-        MainForm.p_device_information.Enabled = False       ' menu system
-        MainForm.p_device_command.Enabled = False
-        MainForm.p_device_status.Enabled = False
+        frm_Main.p_device_information.Enabled = False       ' menu system
+        frm_Main.p_device_command.Enabled = False
+        frm_Main.p_device_status.Enabled = False
 
         ' A stored expiration date that has not passed sets the status to valid without calling
         ' the service; an empty or past date always triggers online validation.
@@ -60,10 +60,10 @@ Public Class frm_License
             If DateDiff(DateInterval.Day, Now, my_new_date) >= 0 Then       ' the license has not expired yet
                 LICENSE_STATUS = -1
             Else
-                LICENSE_STATUS = validate_license_key_website(o_account_id.Text, o_license_key.Text, Environment.MachineName.ToUpper, MainForm.my_mac_address.Text, MainForm.PRODUCT_ID, My.Application.Info.Version.ToString)
+                LICENSE_STATUS = validate_license_key_website(o_account_id.Text, o_license_key.Text, Environment.MachineName.ToUpper, frm_Main.my_mac_address.Text, frm_Main.PRODUCT_ID, My.Application.Info.Version.ToString)
             End If
         Else
-            LICENSE_STATUS = validate_license_key_website(o_account_id.Text, o_license_key.Text, Environment.MachineName.ToUpper, MainForm.my_mac_address.Text, MainForm.PRODUCT_ID, My.Application.Info.Version.ToString)
+            LICENSE_STATUS = validate_license_key_website(o_account_id.Text, o_license_key.Text, Environment.MachineName.ToUpper, frm_Main.my_mac_address.Text, frm_Main.PRODUCT_ID, My.Application.Info.Version.ToString)
 
         End If
 
@@ -78,9 +78,9 @@ Public Class frm_License
                 o_license_expiration.Text = LICENSE_EXPIRATION_DATE
                 o_support_expiration.Text = SUPPORT_EXPIRATION_DATE
 
-                MainForm.p_device_information.Enabled = True       ' menu system
-                MainForm.p_device_command.Enabled = True
-                MainForm.p_device_status.Enabled = True
+                frm_Main.p_device_information.Enabled = True       ' menu system
+                frm_Main.p_device_command.Enabled = True
+                frm_Main.p_device_status.Enabled = True
 
 
             Case 0          ' invalid
@@ -102,7 +102,7 @@ Public Class frm_License
         '###### Get the returned LICENSE_STATUS from VALIDATION ########
         x = o_account_id.Text
         license_key = o_license_key.Text
-        validate_license_key_website(x, license_key, Environment.MachineName.ToUpper, MainForm.my_mac_address.Text, MainForm.PRODUCT_ID, My.Application.Info.Version.ToString)
+        validate_license_key_website(x, license_key, Environment.MachineName.ToUpper, frm_Main.my_mac_address.Text, frm_Main.PRODUCT_ID, My.Application.Info.Version.ToString)
         o_license_key.Text = license_key
         o_account_id.Text = x
 

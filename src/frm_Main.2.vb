@@ -316,7 +316,7 @@ Partial Public Class frm_Main
     End Sub
     Private Sub OnOpenDialogClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Dim ResultValue As System.Windows.Forms.DialogResult = frm_Display_Help_Node.ShowDialog()
+            Dim ResultValue As System.Windows.Forms.DialogResult = frm_About.ShowDialog()
         Catch ex As Exception
         End Try
 
@@ -340,7 +340,7 @@ Partial Public Class frm_Main
     End Sub
     Private Sub OnShowLicenseClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Dim ResultValue As System.Windows.Forms.DialogResult = frm_crypto2.ShowDialog()
+            Dim ResultValue As System.Windows.Forms.DialogResult = frm_License.ShowDialog()
         Catch ex As Exception
         End Try
     End Sub

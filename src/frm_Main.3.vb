@@ -267,14 +267,14 @@ Partial Public Class frm_Main
 
         ' Rows with an empty column 0 are skipped. Columns 2 and 3 must equal the make and model,
         ' and column 4 supplies the class.
-        For i = 0 To DeviceTables.o_node_commands.Rows.Count - 1
-            If DeviceTables.o_node_commands.Item(0, i).Value <> "" Then
-                If DeviceTables.o_node_commands.Item(2, i).Value = o_mfg_make.Text Then
-                    If DeviceTables.o_node_commands.Item(3, i).Value = o_mfg_model.Text Then
-                        Dim processing As String = (DeviceTables.o_node_commands.Item(4, i).Value & " " & DeviceTables.o_node_commands.Item(18, i).Value)
-                        Dim zv = o_class.Items.Add(DeviceTables.o_node_commands.Item(4, i).Value)
+        For i = 0 To frm_Data.o_node_commands.Rows.Count - 1
+            If frm_Data.o_node_commands.Item(0, i).Value <> "" Then
+                If frm_Data.o_node_commands.Item(2, i).Value = o_mfg_make.Text Then
+                    If frm_Data.o_node_commands.Item(3, i).Value = o_mfg_model.Text Then
+                        Dim processing As String = (frm_Data.o_node_commands.Item(4, i).Value & " " & frm_Data.o_node_commands.Item(18, i).Value)
+                        Dim zv = o_class.Items.Add(frm_Data.o_node_commands.Item(4, i).Value)
                         ' When several rows match, the last one sets the selected model.
-                        o_mfg_model_selected.Text = DeviceTables.o_node_commands.Item(1, i).Value
+                        o_mfg_model_selected.Text = frm_Data.o_node_commands.Item(1, i).Value
                     End If
                 End If
             End If

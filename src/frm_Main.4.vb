@@ -285,17 +285,17 @@ Partial Public Class frm_Main
             ' Every matching row overwrites o_device_status.Text, so the last matching row wins.
             ' If no row matches make, model and class, the control keeps its text from the
             ' previous refresh.
-            For cmd = 0 To DeviceTables.o_node_commands.Rows.Count - 1
-                If DeviceTables.o_node_commands(0, cmd).Value <> "" Then
-                    this_command = DeviceTables.o_node_commands(2, cmd).Value & "_" & DeviceTables.o_node_commands(3, cmd).Value
+            For cmd = 0 To frm_Data.o_node_commands.Rows.Count - 1
+                If frm_Data.o_node_commands(0, cmd).Value <> "" Then
+                    this_command = frm_Data.o_node_commands(2, cmd).Value & "_" & frm_Data.o_node_commands(3, cmd).Value
 
-                    If DeviceTables.o_node_commands(2, cmd).Value = o_mfg_make.Text Then
-                        If DeviceTables.o_node_commands(3, cmd).Value = o_mfg_model.Text Then
-                            If DeviceTables.o_node_commands(4, cmd).Value = o_class.Text Then
+                    If frm_Data.o_node_commands(2, cmd).Value = o_mfg_make.Text Then
+                        If frm_Data.o_node_commands(3, cmd).Value = o_mfg_model.Text Then
+                            If frm_Data.o_node_commands(4, cmd).Value = o_class.Text Then
                                 Dim prefix As String
                                 Dim postfix As String
 
-                                get_node_command_prefix_postfix_strings(o_mfg_make.Text, o_mfg_model.Text, DeviceTables.o_node_commands(4, cmd).Value, prefix, postfix)
+                                get_node_command_prefix_postfix_strings(o_mfg_make.Text, o_mfg_model.Text, frm_Data.o_node_commands(4, cmd).Value, prefix, postfix)
 
                                 o_device_status.Text = prefix & status & postfix
                             End If

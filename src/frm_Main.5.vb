@@ -93,13 +93,13 @@ Partial Public Class frm_Main
 
         ' The first row with a non-empty first cell matching make, model and class sets the mode
         ' from column 5. With no match, NODE_MODE keeps its earlier value.
-        For i = 0 To frm_Login.o_node_commands.Rows.Count - 1
-            If frm_Login.o_node_commands(0, i).Value <> "" Then
-                If frm_Login.o_node_commands(2, i).Value = o_mfg_make.Text Then
-                    If frm_Login.o_node_commands(3, i).Value = o_mfg_model.Text Then
-                        If frm_Login.o_node_commands(4, i).Value = o_class.Text Then
-                            l_node_mode = frm_Login.o_node_commands(5, i).Value
-                            NODE_MODE = frm_Login.o_node_commands(5, i).Value
+        For i = 0 To frm_Data.o_node_commands.Rows.Count - 1
+            If frm_Data.o_node_commands(0, i).Value <> "" Then
+                If frm_Data.o_node_commands(2, i).Value = o_mfg_make.Text Then
+                    If frm_Data.o_node_commands(3, i).Value = o_mfg_model.Text Then
+                        If frm_Data.o_node_commands(4, i).Value = o_class.Text Then
+                            l_node_mode = frm_Data.o_node_commands(5, i).Value
+                            NODE_MODE = frm_Data.o_node_commands(5, i).Value
                             Exit For
                         End If
                     End If
@@ -141,19 +141,19 @@ Partial Public Class frm_Main
         Dim i As Integer
         ' Columns 47 and 48 hold make and model, 3 the class and 5 the serial, matching the
         ' positions written by add_node_list_record.
-        For i = 0 To frm_Login.o_node_list.Rows.Count - 1
+        For i = 0 To frm_Data.o_node_list.Rows.Count - 1
             ' Empty cells compare equal to "" here, so blank rows, such as a trailing new row, are
             ' skipped.
-            If frm_Login.o_node_list(0, i).Value <> "" Then
+            If frm_Data.o_node_list(0, i).Value <> "" Then
 
-                If frm_Login.o_node_list(0, i).Value = o_device_name.Text Then
+                If frm_Data.o_node_list(0, i).Value = o_device_name.Text Then
                     ' Records which saved row is being edited; add_node_list_record uses it to
                     ' find and rename that row.
                     o_device_name_selected.Text = o_device_name.Text
-                    o_mfg_make.Text = frm_Login.o_node_list(47, i).Value
-                    o_mfg_model.Text = frm_Login.o_node_list(48, i).Value
-                    o_class.Text = frm_Login.o_node_list(3, i).Value
-                    o_serial_number.Text = frm_Login.o_node_list(5, i).Value
+                    o_mfg_make.Text = frm_Data.o_node_list(47, i).Value
+                    o_mfg_model.Text = frm_Data.o_node_list(48, i).Value
+                    o_class.Text = frm_Data.o_node_list(3, i).Value
+                    o_serial_number.Text = frm_Data.o_node_list(5, i).Value
                     Exit For
                 End If
             End If
@@ -334,22 +334,22 @@ Partial Public Class frm_Main
         Dim l_add_new_record As Integer
 
         Try
-            For i = 0 To frm_Login.o_node_list.Rows.Count - 1
-                If frm_Login.o_node_list(0, i).Value <> "" Then
+            For i = 0 To frm_Data.o_node_list.Rows.Count - 1
+                If frm_Data.o_node_list(0, i).Value <> "" Then
                     Select Case True
                         ' A row matches on the name loaded into o_device_name_selected, not the
                         ' name now typed. A rename therefore updates the old row in place rather
                         ' than adding a second one.
-                        Case frm_Login.o_node_list(0, i).Value = frm_Main.o_device_name_selected.Text
+                        Case frm_Data.o_node_list(0, i).Value = frm_Main.o_device_name_selected.Text
                             ' Any nonzero value stops the append below. Only the five columns
                             ' shown are overwritten; the other arguments are used only when a new
                             ' row is created.
                             l_add_new_record = -1
-                            frm_Login.o_node_list(0, i).Value = frm_Main.o_device_name.Text
-                            frm_Login.o_node_list(47, i).Value = frm_Main.o_mfg_make.Text
-                            frm_Login.o_node_list(48, i).Value = frm_Main.o_mfg_model.Text
-                            frm_Login.o_node_list(3, i).Value = frm_Main.o_class.Text
-                            frm_Login.o_node_list(5, i).Value = frm_Main.o_serial_number.Text
+                            frm_Data.o_node_list(0, i).Value = frm_Main.o_device_name.Text
+                            frm_Data.o_node_list(47, i).Value = frm_Main.o_mfg_make.Text
+                            frm_Data.o_node_list(48, i).Value = frm_Main.o_mfg_model.Text
+                            frm_Data.o_node_list(3, i).Value = frm_Main.o_class.Text
+                            frm_Data.o_node_list(5, i).Value = frm_Main.o_serial_number.Text
 
                             ' Keeps the drop-down in step with the renamed row. Every entry equal
                             ' to the old name is replaced.
@@ -364,7 +364,7 @@ Partial Public Class frm_Main
             Next
 
             Dim l_rows As Integer
-            l_rows = frm_Login.o_node_list.Rows.Count
+            l_rows = frm_Data.o_node_list.Rows.Count
 
             ' Still 0 only when no row matched, so this device name is new to the list.
             If l_add_new_record = 0 Then
@@ -437,7 +437,7 @@ Partial Public Class frm_Main
 
 
                 Dim l_count As Integer
-                l_count = frm_Login.o_node_list.Rows.Add(l_record)
+                l_count = frm_Data.o_node_list.Rows.Add(l_record)
 
                 ' New names are added to the drop-down only here, so the list and the grid gain
                 ' entries together.
@@ -446,7 +446,7 @@ Partial Public Class frm_Main
 
             End If
             Dim l_count1 As Integer
-            l_count1 = frm_Login.o_node_list.Rows.Count
+            l_count1 = frm_Data.o_node_list.Rows.Count
 
 
         Catch ex As Exception

@@ -1,6 +1,5 @@
 Imports System.Threading
 Imports System.Xml
-Imports ApiClient.AppHost.Data2.DeviceTables
 Partial Public Class frm_Main
     Inherits System.Windows.Forms.Form
 
@@ -15,8 +14,8 @@ Partial Public Class frm_Main
         Dim encrypted_string As String
         Dim sum_devices_loaded As Integer = 0
         Dim down_byte_x As Integer = 0
-        Dim node_finger As String = o_finger.Item(1, 0).Value
-        o_node_list.Rows.Clear()
+        Dim node_finger As String = frm_Data.o_finger.Item(1, 0).Value
+        frm_Data.o_node_list.Rows.Clear()
         ' Up to five load attempts, 500 ms apart. A pass that finishes without an exception leaves
         ' the loop through Exit For.
         For retry = 1 To 5
@@ -80,11 +79,11 @@ Partial Public Class frm_Main
 
     Sub save_device_xml()
         Try
-            Dim sum As String = o_node_list.Rows.Count
+            Dim sum As String = frm_Data.o_node_list.Rows.Count
 
             ' With one row or none, the file is never opened, so its contents stay on disk
             ' unchanged.
-            If o_node_list.Rows.Count <= 1 Then GoTo up_02
+            If frm_Data.o_node_list.Rows.Count <= 1 Then GoTo up_02
             Try
                 ' set writer
                 Dim writer = New XmlTextWriter(APPLICATION_XML_FILE_PATH & "\" & XML_DEVICES, Nothing)
@@ -103,17 +102,17 @@ Partial Public Class frm_Main
 
                 Dim iy As String = ""
                 Try
-                    For i As Integer = 0 To o_node_list.Rows.Count - 1 ' 003
+                    For i As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1 ' 003
                         ' Rows with an empty name in column 0 are never written.
-                        If o_node_list.Item(0, i).Value <> "" Then
+                        If frm_Data.o_node_list.Item(0, i).Value <> "" Then
 
                             ' Rows whose column 36 holds "DELETED" are left out of the file and
                             ' only logged.
-                            If o_node_list.Item(36, i).Value <> "DELETED" Then
+                            If frm_Data.o_node_list.Item(36, i).Value <> "DELETED" Then
                                 ' A failure in one row is logged and the loop moves on to the next
                                 ' row.
                                 Try
-                                    iy = iy & o_node_list.Item(0, i).Value & vbTab & o_node_list.Item(10, i).Value & vbTab & ""
+                                    iy = iy & frm_Data.o_node_list.Item(0, i).Value & vbTab & frm_Data.o_node_list.Item(10, i).Value & vbTab & ""
                                     ' Elements go out in the order G, H, A, I, D. read_device_xml
                                     ' matches children by name, so the order is free.
                                     writer.WriteStartElement("DEVICE")
@@ -121,30 +120,30 @@ Partial Public Class frm_Main
                                     ' Every DEVICE gets all five elements even when a value is
                                     ' empty. An empty value is encrypted as "", so the reader sees
                                     ' an empty field, not a missing one.
-                                    If o_node_list.Item(47, i).Value = "" Then
+                                    If frm_Data.o_node_list.Item(47, i).Value = "" Then
                                         writer.WriteElementString("G_command",
                                                               RijndaelSimple.Encrypt("", passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     Else
                                         writer.WriteElementString("G_command",
-                                                                  RijndaelSimple.Encrypt(o_node_list.Item(47, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                                  RijndaelSimple.Encrypt(frm_Data.o_node_list.Item(47, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     End If
-                                    If o_node_list.Item(48, i).Value = "" Then
+                                    If frm_Data.o_node_list.Item(48, i).Value = "" Then
                                         writer.WriteElementString("H_full_line_command",
                                                               RijndaelSimple.Encrypt("", passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     Else
                                         writer.WriteElementString("H_full_line_command",
-                                                              RijndaelSimple.Encrypt(o_node_list.Item(48, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                              RijndaelSimple.Encrypt(frm_Data.o_node_list.Item(48, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     End If
                                     '-------------------------- - --
-                                    If o_node_list.Item(0, i).Value = "" Then
+                                    If frm_Data.o_node_list.Item(0, i).Value = "" Then
                                         writer.WriteElementString("A_device_name",
                                        RijndaelSimple.Encrypt("", passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     Else
                                         writer.WriteElementString("A_device_name",  ' AKA device name  provided by yolink
-                                       RijndaelSimple.Encrypt(o_node_list.Item(0, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                       RijndaelSimple.Encrypt(frm_Data.o_node_list.Item(0, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     End If
                                     '-------------------------- - --
-                                    If o_node_list.Item(3, i).Value = "" Then
+                                    If frm_Data.o_node_list.Item(3, i).Value = "" Then
                                         ' An empty serial number is stored as ACQUIRE_IN_PROG, so
                                         ' on the next load this device reads back that value
                                         ' rather than an empty string.
@@ -152,15 +151,15 @@ Partial Public Class frm_Main
                                         RijndaelSimple.Encrypt(ACQUIRE_IN_PROG, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     Else
                                         writer.WriteElementString("I_serial_number",
-                                        RijndaelSimple.Encrypt(o_node_list.Item(3, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                        RijndaelSimple.Encrypt(frm_Data.o_node_list.Item(3, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     End If
                                     '-------------------------- - --
-                                    If o_node_list.Item(5, i).Value = "" Then
+                                    If frm_Data.o_node_list.Item(5, i).Value = "" Then
                                         writer.WriteElementString("D_class",
                                        RijndaelSimple.Encrypt("", passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     Else
                                         writer.WriteElementString("D_class",
-                                       RijndaelSimple.Encrypt(o_node_list.Item(5, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                       RijndaelSimple.Encrypt(frm_Data.o_node_list.Item(5, i).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     End If
                                     writer.WriteEndElement()
                                 Catch ex As Exception
@@ -169,7 +168,7 @@ Partial Public Class frm_Main
 
 
                             Else
-                                log("", "write device_xml: skipping deleted device " & o_node_list.Item(0, i).Value)
+                                log("", "write device_xml: skipping deleted device " & frm_Data.o_node_list.Item(0, i).Value)
 
                             End If
 
@@ -215,10 +214,10 @@ up_02:
     Private Sub ConfirmDeleteDevice(sender As Object, e As EventArgs) Handles b_delete_device.Click
         If MsgBox("Are you sure you want to delete this device", MsgBoxStyle.YesNo, "Remove Selected Record?") =
             MsgBoxResult.Yes Then
-            For ix As Integer = 0 To o_node_list.Rows.Count - 1 ' 003
-                If o_node_list.Item(0, ix).Value <> "" Then
-                    If o_node_list.Item(0, ix).Value = o_device_name_selected.Text Then
-                        o_node_list.Rows.RemoveAt(ix)
+            For ix As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1 ' 003
+                If frm_Data.o_node_list.Item(0, ix).Value <> "" Then
+                    If frm_Data.o_node_list.Item(0, ix).Value = o_device_name_selected.Text Then
+                        frm_Data.o_node_list.Rows.RemoveAt(ix)
                         ' Stop at the first match. RemoveAt shifts later rows up while the loop
                         ' bound stays fixed, so continuing could index past the last row. Only one
                         ' row per name is removed.

@@ -15,16 +15,16 @@ Partial Public Class osm_general1
         Try
             tlist.Items.Clear()
             del_sw = 0
-            For i = 0 To DeviceTables.o_event_list.Rows.Count - 1
+            For i = 0 To frm_Data.o_event_list.Rows.Count - 1
                 ' Rows with both device columns empty are never removed.
-                If DeviceTables.o_event_list.Item(16, i).Value <> "" Or DeviceTables.o_event_list.Item(26, i).Value <> "" Then
+                If frm_Data.o_event_list.Item(16, i).Value <> "" Or frm_Data.o_event_list.Item(26, i).Value <> "" Then
                     sw = 0
-                    For j = 0 To DeviceTables.o_node_list.Rows.Count - 1
-                        If DeviceTables.o_node_list.Item(0, j).Value <> "" Then
+                    For j = 0 To frm_Data.o_node_list.Rows.Count - 1
+                        If frm_Data.o_node_list.Item(0, j).Value <> "" Then
                             Select Case 0
                                 Case 0
-                                    If DeviceTables.o_event_list.Item(16, i).Value = DeviceTables.o_node_list.Item(49, j).Value Then sw = -1
-                                    If DeviceTables.o_event_list.Item(26, i).Value = DeviceTables.o_node_list.Item(49, j).Value Then sw = -1
+                                    If frm_Data.o_event_list.Item(16, i).Value = frm_Data.o_node_list.Item(49, j).Value Then sw = -1
+                                    If frm_Data.o_event_list.Item(26, i).Value = frm_Data.o_node_list.Item(49, j).Value Then sw = -1
                             End Select
                             If sw = -1 Then Exit For
                         End If
@@ -32,21 +32,21 @@ Partial Public Class osm_general1
                     If sw = 0 Then
                         sw = 0
                         For k = 0 To tlist.Items.Count - 1
-                            If tlist.Items(k) = DeviceTables.o_event_list.Item(0, i).Value Then
+                            If tlist.Items(k) = frm_Data.o_event_list.Item(0, i).Value Then
                                 sw = -1
                                 Exit For
                             End If
                         Next
                         ' Each id is listed once.
-                        If sw = 0 Then tlist.Items.Add(DeviceTables.o_event_list.Item(0, i).Value)
+                        If sw = 0 Then tlist.Items.Add(frm_Data.o_event_list.Item(0, i).Value)
                     End If
                 End If
             Next
             For i = 0 To tlist.Items.Count - 1
                 ' Walks backward so RemoveAt does not shift rows that have not been checked yet.
-                For j = DeviceTables.o_event_list.Rows.Count - 1 To 0 Step -1
-                    If DeviceTables.o_event_list.Item(0, j).Value = tlist.Items(i) Then
-                        DeviceTables.o_event_list.Rows.RemoveAt(j)
+                For j = frm_Data.o_event_list.Rows.Count - 1 To 0 Step -1
+                    If frm_Data.o_event_list.Item(0, j).Value = tlist.Items(i) Then
+                        frm_Data.o_event_list.Rows.RemoveAt(j)
                         del_sw = -1
                     End If
                 Next

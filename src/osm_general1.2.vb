@@ -22,8 +22,6 @@ Imports System.Drawing.Drawing2D
 Imports RestSharp
 Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
-Imports ApiClient.AppHost.Data2
-Imports ApiClient.AppHost.Data2.DeviceTables
 
 
 Partial Public Class osm_general1
@@ -38,7 +36,7 @@ Partial Public Class osm_general1
 
             ' Next excludes its upper bound, so the suffix runs from 1111 to 99998. Each call gets
             ' its own working copy rather than the shared snapshot file.
-            nbr = RND.Next(1111, 99999)
+            nbr = osm_public_variables.RND.Next(1111, 99999)
             image_source_file = file_folder & "\camera_snapshot.jpg"
             work_filename = file_folder & "\working_" & nbr & ".jpg"
 
@@ -79,41 +77,41 @@ Partial Public Class osm_general1
             ' The first row matching both manufacturer and model, ignoring case, fills the outputs
             ' from columns 2 to 28. With no match, the ByRef arguments keep their values. An error
             ' partway leaves some of them set.
-            For i = 0 To DeviceTables.o_device_specification.Rows.Count - 1
+            For i = 0 To frm_Data.o_device_specification.Rows.Count - 1
                 ' Pending window messages are processed on every row of the scan.
                 Application.DoEvents()
 
-                If Not DeviceTables.o_device_specification.Item(1, i).Value = "" Then
+                If Not frm_Data.o_device_specification.Item(1, i).Value = "" Then
 
-                    If mfg_name.ToString.ToUpper = DeviceTables.o_device_specification.Item(0, i).Value.ToString.ToUpper Then
-                        If model.ToString.ToUpper = DeviceTables.o_device_specification.Item(1, i).Value.ToString.ToUpper Then
-                            pantilt = DeviceTables.o_device_specification.Item(2, i).Value
-                            motion = DeviceTables.o_device_specification.Item(3, i).Value
-                            get_image_url = DeviceTables.o_device_specification.Item(4, i).Value
-                            move_up_start = DeviceTables.o_device_specification.Item(5, i).Value
-                            move_up_stop = DeviceTables.o_device_specification.Item(6, i).Value
-                            move_down_start = DeviceTables.o_device_specification.Item(7, i).Value
-                            move_down_stop = DeviceTables.o_device_specification.Item(8, i).Value
-                            move_left_start = DeviceTables.o_device_specification.Item(9, i).Value
-                            move_left_stop = DeviceTables.o_device_specification.Item(10, i).Value
-                            move_right_start = DeviceTables.o_device_specification.Item(11, i).Value
-                            move_right_stop = DeviceTables.o_device_specification.Item(12, i).Value
-                            motion_check = DeviceTables.o_device_specification.Item(13, i).Value
-                            motion_set_value = DeviceTables.o_device_specification.Item(14, i).Value
-                            motion_clear_value = DeviceTables.o_device_specification.Item(15, i).Value
-                            preset_count = DeviceTables.o_device_specification.Item(16, i).Value
-                            preset_go_1 = DeviceTables.o_device_specification.Item(17, i).Value
-                            preset_set_1 = DeviceTables.o_device_specification.Item(18, i).Value
-                            preset_go_2 = DeviceTables.o_device_specification.Item(19, i).Value
-                            preset_set_2 = DeviceTables.o_device_specification.Item(20, i).Value
-                            preset_go_3 = DeviceTables.o_device_specification.Item(21, i).Value
-                            preset_set_3 = DeviceTables.o_device_specification.Item(22, i).Value
-                            preset_go_4 = DeviceTables.o_device_specification.Item(23, i).Value
-                            preset_set_4 = DeviceTables.o_device_specification.Item(24, i).Value
-                            preset_go_5 = DeviceTables.o_device_specification.Item(25, i).Value
-                            preset_set_5 = DeviceTables.o_device_specification.Item(26, i).Value
-                            preset_go_6 = DeviceTables.o_device_specification.Item(27, i).Value
-                            preset_set_6 = DeviceTables.o_device_specification.Item(28, i).Value
+                    If mfg_name.ToString.ToUpper = frm_Data.o_device_specification.Item(0, i).Value.ToString.ToUpper Then
+                        If model.ToString.ToUpper = frm_Data.o_device_specification.Item(1, i).Value.ToString.ToUpper Then
+                            pantilt = frm_Data.o_device_specification.Item(2, i).Value
+                            motion = frm_Data.o_device_specification.Item(3, i).Value
+                            get_image_url = frm_Data.o_device_specification.Item(4, i).Value
+                            move_up_start = frm_Data.o_device_specification.Item(5, i).Value
+                            move_up_stop = frm_Data.o_device_specification.Item(6, i).Value
+                            move_down_start = frm_Data.o_device_specification.Item(7, i).Value
+                            move_down_stop = frm_Data.o_device_specification.Item(8, i).Value
+                            move_left_start = frm_Data.o_device_specification.Item(9, i).Value
+                            move_left_stop = frm_Data.o_device_specification.Item(10, i).Value
+                            move_right_start = frm_Data.o_device_specification.Item(11, i).Value
+                            move_right_stop = frm_Data.o_device_specification.Item(12, i).Value
+                            motion_check = frm_Data.o_device_specification.Item(13, i).Value
+                            motion_set_value = frm_Data.o_device_specification.Item(14, i).Value
+                            motion_clear_value = frm_Data.o_device_specification.Item(15, i).Value
+                            preset_count = frm_Data.o_device_specification.Item(16, i).Value
+                            preset_go_1 = frm_Data.o_device_specification.Item(17, i).Value
+                            preset_set_1 = frm_Data.o_device_specification.Item(18, i).Value
+                            preset_go_2 = frm_Data.o_device_specification.Item(19, i).Value
+                            preset_set_2 = frm_Data.o_device_specification.Item(20, i).Value
+                            preset_go_3 = frm_Data.o_device_specification.Item(21, i).Value
+                            preset_set_3 = frm_Data.o_device_specification.Item(22, i).Value
+                            preset_go_4 = frm_Data.o_device_specification.Item(23, i).Value
+                            preset_set_4 = frm_Data.o_device_specification.Item(24, i).Value
+                            preset_go_5 = frm_Data.o_device_specification.Item(25, i).Value
+                            preset_set_5 = frm_Data.o_device_specification.Item(26, i).Value
+                            preset_go_6 = frm_Data.o_device_specification.Item(27, i).Value
+                            preset_set_6 = frm_Data.o_device_specification.Item(28, i).Value
                             Exit For
                         End If
                     End If
@@ -140,7 +138,7 @@ Partial Public Class osm_general1
                 ' Each Shell call waits for its program to exit, so the default speaker and the
                 ' volume are set before voice.exe starts speaking. Double quotes are removed from
                 ' the speaker name so the quoted argument stays intact.
-                Dim x2 = Shell(APPLICATION_XML_FILE_PATH & "\soundvolumeview.exe /SetDefault " & Chr(34) & Replace(speaker & "", Chr(34), "") & Chr(34), vbHide, True)
+                Dim x2 = Shell(APPLICATION_XML_FILE_PATH & "\soundvolumeview.exe /SetDefault " & Chr(34) & Strings.Replace(speaker & "", Chr(34), "") & Chr(34), vbHide, True)
             End If
 
             Dim new_volume As Integer
@@ -152,7 +150,7 @@ Partial Public Class osm_general1
             Dim X As Integer = Shell(APPLICATION_XML_FILE_PATH & "\nircmd.exe setsysvolume " & new_volume, vbHide, True)
 
             'wait for the above applications to finish running before continuing processing
-            Dim x1 = Shell(APPLICATION_XML_FILE_PATH & "\voice.exe " & Chr(34) & Replace(msg & "", Chr(34), "'") & Chr(34), vbHide, True)
+            Dim x1 = Shell(APPLICATION_XML_FILE_PATH & "\voice.exe " & Chr(34) & Strings.Replace(msg & "", Chr(34), "'") & Chr(34), vbHide, True)
 
         Else
             'voice.exe was not located
@@ -171,19 +169,19 @@ Partial Public Class osm_general1
         ' The id looks like 437-52018-803311: milliseconds (0 to 999) and two randoms from 11111
         ' to 999998. It must not match column 12 or column 49 of any node row whose column 0 is
         ' filled.
-        new_id = Now.Millisecond & "-" & RND.Next(11111, 999999) & "-" & RND.Next(11111, 999999)
+        new_id = Now.Millisecond & "-" & osm_public_variables.RND.Next(11111, 999999) & "-" & osm_public_variables.RND.Next(11111, 999999)
         Do
             duplicate_id = 0
-            For i = 0 To o_node_list.Rows.Count - 1
-                If Not o_node_list.Item(0, i).Value = "" Then
-                    If o_node_list.Item(12, i).Value = new_id Then duplicate_id = -1
-                    If o_node_list.Item(49, i).Value = new_id Then duplicate_id = -1
+            For i = 0 To frm_Data.o_node_list.Rows.Count - 1
+                If Not frm_Data.o_node_list.Item(0, i).Value = "" Then
+                    If frm_Data.o_node_list.Item(12, i).Value = new_id Then duplicate_id = -1
+                    If frm_Data.o_node_list.Item(49, i).Value = new_id Then duplicate_id = -1
 
                     If duplicate_id = -1 Then
                         Thread.Sleep(100)
                         ' The + binds before &, so the last random part is raised by one (11112 to
                         ' 999999), and the scan restarts from the first row.
-                        new_id = Now.Millisecond & "-" & RND.Next(11111, 999999) & "-" & RND.Next(11111, 999999) + 1
+                        new_id = Now.Millisecond & "-" & osm_public_variables.RND.Next(11111, 999999) & "-" & osm_public_variables.RND.Next(11111, 999999) + 1
                         Exit For
                     End If
                 End If
@@ -202,18 +200,18 @@ Partial Public Class osm_general1
 
         ' The command id looks like 437-5201, with a random part from 1111 to 9998. It is checked
         ' only against column 53.
-        new_id = Now.Millisecond & "-" & RND.Next(1111, 9999)
+        new_id = Now.Millisecond & "-" & osm_public_variables.RND.Next(1111, 9999)
         Do
             duplicate_id = 0
-            For i = 0 To o_node_list.Rows.Count - 1
-                If Not o_node_list.Item(0, i).Value = "" Then
-                    If o_node_list.Item(53, i).Value = new_id Then duplicate_id = -1
+            For i = 0 To frm_Data.o_node_list.Rows.Count - 1
+                If Not frm_Data.o_node_list.Item(0, i).Value = "" Then
+                    If frm_Data.o_node_list.Item(53, i).Value = new_id Then duplicate_id = -1
 
                     If duplicate_id = -1 Then
                         Thread.Sleep(100)
                         ' As with the workflow id, + applies before &, so the retried number falls
                         ' in 1112 to 9999.
-                        new_id = Now.Millisecond & "-" & RND.Next(1111, 9999) + 1
+                        new_id = Now.Millisecond & "-" & osm_public_variables.RND.Next(1111, 9999) + 1
                         Exit For
                     End If
 
@@ -238,21 +236,21 @@ Partial Public Class osm_general1
             model = "PC-1000"
         End If
 
-        For i = 0 To o_device_specification.Rows.Count - 1
-            If Not o_device_specification.Item(0, i).Value = "" Then
+        For i = 0 To frm_Data.o_device_specification.Rows.Count - 1
+            If Not frm_Data.o_device_specification.Item(0, i).Value = "" Then
                 Dim sample_name As String
 
-                sample_name = model & "\" & o_device_specification.Item(0, i).Value
+                sample_name = model & "\" & frm_Data.o_device_specification.Item(0, i).Value
 
                 ' Unlike get_camera_info, manufacturer and model are compared case-sensitively
                 ' here. With no match the function returns Nothing.
-                If mfg = o_device_specification.Item(0, i).Value Then
+                If mfg = frm_Data.o_device_specification.Item(0, i).Value Then
 
                     'get the image location from the device specification.  This location is reletive to the application defined mobile directory
-                    sample_name = model & "\" & o_device_specification.Item(1, i).Value
-                    If model = o_device_specification.Item(1, i).Value Then
+                    sample_name = model & "\" & frm_Data.o_device_specification.Item(1, i).Value
+                    If model = frm_Data.o_device_specification.Item(1, i).Value Then
                         ' Column 32 holds the image file name, relative to images\mobile\devices.
-                        device_img = APPLICATION_XML_FILE_PATH & "\images\mobile\devices\" & o_device_specification.Item(32, i).Value
+                        device_img = APPLICATION_XML_FILE_PATH & "\images\mobile\devices\" & frm_Data.o_device_specification.Item(32, i).Value
                         Exit For
                     End If
 
@@ -269,12 +267,12 @@ Partial Public Class osm_general1
 
             Dim category_found As Integer = 0
 
-            For i = 0 To o_category_list.Rows.Count - 1
-                If Not o_category_list.Item(0, i).Value = "" Then
+            For i = 0 To frm_Data.o_category_list.Rows.Count - 1
+                If Not frm_Data.o_category_list.Item(0, i).Value = "" Then
                     ' Only the stored name is trimmed; the category argument is upper-cased but
                     ' not trimmed before comparing. A Nothing category throws, and nothing is
                     ' added.
-                    Select Case CStr(o_category_list.Item(0, i).Value).ToString.ToUpper.Trim
+                    Select Case CStr(frm_Data.o_category_list.Item(0, i).Value).ToString.ToUpper.Trim
                         Case category.ToString.ToUpper
                             category_found = -1
                             Exit For
@@ -286,7 +284,7 @@ Partial Public Class osm_general1
             If category_found = 0 Then
                 'add category to grid
                 Dim newrow As Integer
-                newrow = o_category_list.Rows.Add(category, filename, category_enabled)
+                newrow = frm_Data.o_category_list.Rows.Add(category, filename, category_enabled)
             End If
 
 

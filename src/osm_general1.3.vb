@@ -15,7 +15,7 @@ Partial Public Class osm_general1
 
         Try
 
-            M_RECORD_POINTER = DeviceTables.o_node_list.Rows.Count
+            M_RECORD_POINTER = frm_Data.o_node_list.Rows.Count
             o_new_record_data(0) = device_name
             o_new_record_data(1) = node_name
             o_new_record_data(2) = node_location
@@ -78,9 +78,9 @@ Partial Public Class osm_general1
             o_new_record_data(59) = record_status_data
             o_new_record_data(60) = record_other_data
 
-            M_RECORD_POINTER = DeviceTables.o_node_list.Rows.Add(o_new_record_data)
+            M_RECORD_POINTER = frm_Data.o_node_list.Rows.Add(o_new_record_data)
 
-            M_RECORD_POINTER = DeviceTables.o_node_list.Rows.Count
+            M_RECORD_POINTER = frm_Data.o_node_list.Rows.Count
         Catch ex As Exception
             log("", ApiClient.StringTable.GetString(22047) + ex.ToString)
         End Try
@@ -88,11 +88,11 @@ Partial Public Class osm_general1
     Public Shared Function get_device_image(ByVal mfg, model)
         Dim XML_FILE As String
 
-        For i = 0 To DeviceTables.o_device_specification.Rows.Count - 1 Step 1
-            If DeviceTables.o_device_specification(0, i).Value <> "" Then
-                If mfg = DeviceTables.o_device_specification(0, i).Value Then
-                    If model = DeviceTables.o_device_specification(1, i).Value Then
-                        XML_FILE = APPLICATION_XML_FILE_PATH & ApiClient.StringTable.GetString(21992) & DeviceTables.o_device_specification(32, i).Value
+        For i = 0 To frm_Data.o_device_specification.Rows.Count - 1 Step 1
+            If frm_Data.o_device_specification(0, i).Value <> "" Then
+                If mfg = frm_Data.o_device_specification(0, i).Value Then
+                    If model = frm_Data.o_device_specification(1, i).Value Then
+                        XML_FILE = APPLICATION_XML_FILE_PATH & ApiClient.StringTable.GetString(21992) & frm_Data.o_device_specification(32, i).Value
                     End If
                 End If
             End If
@@ -139,6 +139,37 @@ Partial Public Class osm_general1
 
         Catch ex As Exception
 
+        End Try
+
+    End Sub
+    Public Shared Sub read_node_commands_xml()
+
+        'LOADS THE DEVICE COMMAND TABLE (PrinoFen.XML) INTO o_node_commands, ONE <COMMAND> A ROW
+
+        Dim doc As XmlDocument
+        Dim nl As XmlNodeList
+        Dim nd As XmlNode
+        Dim i, column As Integer
+        Dim COLUMN_NAMES() As String = {"key", "device_type", "make", "model", "class", "mode", "column_06", "column_07", "column_08", "column_09",
+                                        "operand_list", "commands", "column_12", "status_options", "prefix", "postfix", "scan_delay", "scan_delay_range", "marker"}
+
+        Try
+            doc = New XmlDocument
+            doc.XmlResolver = Nothing
+            doc.Load(APPLICATION_XML_FILE_PATH & "\PrinoFen.XML")
+            frm_Data.o_node_commands.Rows.Clear()
+            nl = doc.GetElementsByTagName("COMMAND")
+            For Each nd In nl
+                Dim row(COLUMN_NAMES.Length - 1) As String
+                For i = 0 To nd.ChildNodes.Count - 1
+                    column = Array.IndexOf(COLUMN_NAMES, nd.ChildNodes.Item(i).Name.ToString)
+                    If column > -1 Then row(column) = nd.ChildNodes.Item(i).InnerText
+                Next
+                If row(0) <> "" Then frm_Data.o_node_commands.Rows.Add(row)
+            Next
+
+        Catch ex As Exception
+            log("", "read_node_commands_xml: " & ex.Message)
         End Try
 
     End Sub
@@ -202,7 +233,7 @@ Partial Public Class osm_general1
     Public Shared Sub OnSecuring(ByVal sender As Object, ByRef cancel As Boolean)
 
     End Sub
-    Public Shared Sub log(ByVal log_type, ByVal msg)
+    Public Shared Sub log(Optional ByVal log_type = "", Optional ByVal msg = "")
         Dim log_file As String
         Dim fileWriter As System.IO.StreamWriter
 

@@ -74,10 +74,10 @@ Partial Public Class osm_general1
             Try
                ' With one row or fewer no file is written, yet this still counts as success and
                ' ends the retries.
-               If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Rows.Count > 1 Then
+               If frm_Data.o_node_list.Rows.Count > 1 Then
                   Dim writer As New XmlTextWriter(osm_public_variables.UPDATE_PATH & "\" & file_name, Nothing)
                   writer.Indentation = 2
-                  writer.Formatting = Formatting.Indented
+                  writer.Formatting = System.Xml.Formatting.Indented
                   writer.WriteStartDocument()
                   writer.WriteStartElement("node_status")
                   writer.WriteStartAttribute("version")
@@ -86,19 +86,19 @@ Partial Public Class osm_general1
                   ' A failure while reading rows is logged here and the root element is still
                   ' closed, so the file can hold an empty node_status element.
                   Try
-                     For row = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_list.Rows.Count - 1
+                     For row = 0 To frm_Data.o_node_list.Rows.Count - 1
                         ' Keeps the form responsive. Handlers that run here may change the list
                         ' between rows.
                         Application.DoEvents()
-                        If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(0, row).Value <> "" Then
+                        If frm_Data.o_node_list.Item(0, row).Value <> "" Then
                            ' Only the first row with a non-empty id and this refid is written.
-                           If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(4, row).Value = refid Then
+                           If frm_Data.o_node_list.Item(4, row).Value = refid Then
                               writer.WriteStartElement("NODE")
                               ' refid, status and results (columns 4, 7 and 8) are each encrypted
                               ' with the shared encryption_variables, so a reader needs the same
                               ' settings to decrypt them.
                               writer.WriteElementString("node_refid", RijndaelSimple.Encrypt(
-                                                      ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(4, row).Value,
+                                                      frm_Data.o_node_list.Item(4, row).Value,
                                                       encryption_variables.passPhrase,
                                                       encryption_variables.saltValue,
                                                       encryption_variables.hashAlgorithm,
@@ -107,7 +107,7 @@ Partial Public Class osm_general1
                                                       encryption_variables.keySize
                                                       ))
                               writer.WriteElementString("node_status", RijndaelSimple.Encrypt(
-                                                      ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(7, row).Value,
+                                                      frm_Data.o_node_list.Item(7, row).Value,
                                                       encryption_variables.passPhrase,
                                                       encryption_variables.saltValue,
                                                       encryption_variables.hashAlgorithm,
@@ -116,7 +116,7 @@ Partial Public Class osm_general1
                                                       encryption_variables.keySize
                                                       ))
                               writer.WriteElementString("node_results", RijndaelSimple.Encrypt(
-                                                      ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(8, row).Value,
+                                                      frm_Data.o_node_list.Item(8, row).Value,
                                                       encryption_variables.passPhrase,
                                                       encryption_variables.saltValue,
                                                       encryption_variables.hashAlgorithm,
@@ -161,26 +161,26 @@ Partial Public Class osm_general1
 
          If mfg_name <> "" And mfg_model <> "" And device_class <> "" Then
             Try
-               For i = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Rows.Count - 1
+               For i = 0 To frm_Data.o_node_commands.Rows.Count - 1
                   Application.DoEvents()
                   ' A row that throws while being read is skipped without logging and the search
                   ' goes on.
                   Try
-                     If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(0, i).Value <> "" Then
+                     If frm_Data.o_node_commands.Item(0, i).Value <> "" Then
                         ' key_str only feeds the detail log; matching uses the direct comparisons
                         ' below.
-                        key_str = mfg_name.ToUpper.Trim & "-" & ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(2, i).Value.ToString.ToUpper.Trim
+                        key_str = mfg_name.ToUpper.Trim & "-" & frm_Data.o_node_commands.Item(2, i).Value.ToString.ToUpper.Trim
                         If osm_public_variables.LOG_LEVEL = "DETAIL" Then log(, "FOUND 1:" & key_str)
-                        If mfg_name.ToUpper.Trim = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(2, i).Value.ToString.ToUpper.Trim Then
-                           key_str = mfg_model.ToUpper.Trim & "-" & ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(3, i).Value.ToString.ToUpper.Trim
+                        If mfg_name.ToUpper.Trim = frm_Data.o_node_commands.Item(2, i).Value.ToString.ToUpper.Trim Then
+                           key_str = mfg_model.ToUpper.Trim & "-" & frm_Data.o_node_commands.Item(3, i).Value.ToString.ToUpper.Trim
                            If osm_public_variables.LOG_LEVEL = "DETAIL" Then log(, "FOUND 2:" & key_str)
-                           If mfg_model.ToUpper.Trim = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(3, i).Value.ToString.ToUpper.Trim Then
-                              key_str = device_class.ToUpper.Trim & "-" & ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(4, i).Value.ToString.ToUpper.Trim
+                           If mfg_model.ToUpper.Trim = frm_Data.o_node_commands.Item(3, i).Value.ToString.ToUpper.Trim Then
+                              key_str = device_class.ToUpper.Trim & "-" & frm_Data.o_node_commands.Item(4, i).Value.ToString.ToUpper.Trim
                               If osm_public_variables.LOG_LEVEL = "DETAIL" Then log(, "FOUND 3:" & key_str)
-                              If device_class.ToUpper.Trim = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(4, i).Value.ToString.ToUpper.Trim Then
-                                 operand_list = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(10, i).Value
-                                 option_list = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(11, i).Value
-                                 status_list = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(13, i).Value
+                              If device_class.ToUpper.Trim = frm_Data.o_node_commands.Item(4, i).Value.ToString.ToUpper.Trim Then
+                                 operand_list = frm_Data.o_node_commands.Item(10, i).Value
+                                 option_list = frm_Data.o_node_commands.Item(11, i).Value
+                                 status_list = frm_Data.o_node_commands.Item(13, i).Value
                                  If osm_public_variables.LOG_LEVEL = "DETAIL" Then log(, "STATUS_LIST: " & status_list)
                                  Exit For
                               End If
@@ -222,9 +222,9 @@ Partial Public Class osm_general1
          ' If any listed controller with an id has an empty type (column 2), this is treated as an
          ' individual controller and controller.xml is not written at all.
          controller = -1
-         For row = 0 To ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Rows.Count - 1
-            If ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(0, row).Value <> "" Then
-               If ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(2, row).Value = "" Then
+         For row = 0 To frm_Data.o_controller_list.Rows.Count - 1
+            If frm_Data.o_controller_list.Item(0, row).Value <> "" Then
+               If frm_Data.o_controller_list.Item(2, row).Value = "" Then
                   controller = 0
                   Exit For
                End If
@@ -240,7 +240,7 @@ Partial Public Class osm_general1
                Try
                   Dim writer As New XmlTextWriter(osm_public_variables.APPLICATION_XML_FILE_PATH & "\" & file_name, Nothing)
                   writer.Indentation = 2
-                  writer.Formatting = Formatting.Indented
+                  writer.Formatting = System.Xml.Formatting.Indented
                   writer.WriteStartDocument()
                   ' The root element has the same name, node_status, as in the status update
                   ' files.
@@ -248,16 +248,16 @@ Partial Public Class osm_general1
                   writer.WriteStartAttribute("version")
                   writer.WriteString("1.0")
                   writer.WriteEndAttribute()
-                  For row = 0 To ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Rows.Count - 1
-                     If ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(0, row).Value <> "" Then
+                  For row = 0 To frm_Data.o_controller_list.Rows.Count - 1
+                     If frm_Data.o_controller_list.Item(0, row).Value <> "" Then
                         writer.WriteStartElement("entry")
-                        writer.WriteElementString("id", ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(0, row).Value)
-                        writer.WriteElementString("description", ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(1, row).Value)
-                        writer.WriteElementString("type", ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(2, row).Value)
+                        writer.WriteElementString("id", frm_Data.o_controller_list.Item(0, row).Value)
+                        writer.WriteElementString("description", frm_Data.o_controller_list.Item(1, row).Value)
+                        writer.WriteElementString("type", frm_Data.o_controller_list.Item(2, row).Value)
                         ' Columns 3, 4 and 6 are encrypted, while id, description, type and data03
                         ' (column 5) are written as plain text.
                         writer.WriteElementString("data01", RijndaelSimple.Encrypt(
-                                                ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(3, row).Value,
+                                                frm_Data.o_controller_list.Item(3, row).Value,
                                                 encryption_variables.passPhrase,
                                                 encryption_variables.saltValue,
                                                 encryption_variables.hashAlgorithm,
@@ -266,7 +266,7 @@ Partial Public Class osm_general1
                                                 encryption_variables.keySize
                                                 ))
                         writer.WriteElementString("data02", RijndaelSimple.Encrypt(
-                                                ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(4, row).Value,
+                                                frm_Data.o_controller_list.Item(4, row).Value,
                                                 encryption_variables.passPhrase,
                                                 encryption_variables.saltValue,
                                                 encryption_variables.hashAlgorithm,
@@ -274,9 +274,9 @@ Partial Public Class osm_general1
                                                 encryption_variables.initVector,
                                                 encryption_variables.keySize
                                                 ))
-                        writer.WriteElementString("data03", ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(5, row).Value)
+                        writer.WriteElementString("data03", frm_Data.o_controller_list.Item(5, row).Value)
                         writer.WriteElementString("data04", RijndaelSimple.Encrypt(
-                                                ApiClient.AppHost.Data2.DeviceTables.o_controller_list.Item(6, row).Value,
+                                                frm_Data.o_controller_list.Item(6, row).Value,
                                                 encryption_variables.passPhrase,
                                                 encryption_variables.saltValue,
                                                 encryption_variables.hashAlgorithm,

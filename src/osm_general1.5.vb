@@ -25,7 +25,7 @@ Partial Public Class osm_general1
         Try
             Dim oFilename As String = "ACTIONS.xml"
             ' The table is cleared once, before the retry loop, not at the start of each attempt.
-            AppHost.Data2.DeviceTables.o_event_list.Rows.Clear()
+            frm_Data.o_event_list.Rows.Clear()
             ' Makes up to five attempts with a 500 ms pause after each failure, so a file that
             ' never opens costs about 2.5 seconds of sleeping on top of the load times.
             For zi = 1 To 5
@@ -178,7 +178,7 @@ Partial Public Class osm_general1
                                         ' left out of the header row.
                                         If intValue = (-1) Then
                                             Dim rowObjectArray = New Object() {myValue, myValue2, myValue3, myValue4, myValue5, myValue6, myValue7, myValue8, myValue9, myValue10, myValue11, myValue12, myValue13, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
-                                            Dim index As Integer = AppHost.Data2.DeviceTables.o_event_list.Rows.Add(rowObjectArray)
+                                            Dim index As Integer = frm_Data.o_event_list.Rows.Add(rowObjectArray)
                                             intValue = 0
                                         End If
                                         ' Clears the event fields listed here so one event's
@@ -225,7 +225,7 @@ Partial Public Class osm_general1
                                         ' 20 and event_repeats to index 21, with myValue19 after
                                         ' them at index 22. All other columns are empty strings.
                                         Dim rowObjectArray1 = New Object() {myValue, myValue2, "", "", "", "", "", "", "", "", "", "", "", "", "", myValue14, myValue15, myValue16, myValue17, myValue18, myValue20, myValue21, myValue19, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
-                                        Dim index1 As Integer = AppHost.Data2.DeviceTables.o_event_list.Rows.Add(rowObjectArray1)
+                                        Dim index1 As Integer = frm_Data.o_event_list.Rows.Add(rowObjectArray1)
                                     End If
                                     ' Each "condition" element produces its own row, keyed by the
                                     ' same two decrypted rule values as the event rows.
@@ -234,7 +234,7 @@ Partial Public Class osm_general1
                                         ' is a condition rather than an event.
                                         If intValue = (-1) Then
                                             Dim rowObjectArray = New Object() {myValue, myValue2, myValue3, myValue4, myValue5, myValue6, myValue7, myValue8, myValue9, myValue10, myValue11, myValue12, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
-                                            Dim index As Integer = AppHost.Data2.DeviceTables.o_event_list.Rows.Add(rowObjectArray)
+                                            Dim index As Integer = frm_Data.o_event_list.Rows.Add(rowObjectArray)
                                             intValue = 0
                                         End If
                                         ' Clears the condition fields listed here before each
@@ -398,7 +398,7 @@ Partial Public Class osm_general1
                                         ' they were read. The last two columns and the event and
                                         ' header columns stay empty.
                                         Dim rowObjectArray3 = New Object() {myValue, myValue2, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", myValue22, myValue23, myValue24, myValue25, myValue26, myValue27, myValue28, myValue29, myValue30, myValue31, myValue32, myValue33, myValue34, myValue35, myValue36, myValue37, myValue38, myValue39, myValue40, myValue41, myValue42, myValue43, myValue44, myValue45, myValue46, myValue47, myValue48, myValue49, myValue50, "", ""}
-                                        AppHost.Data2.DeviceTables.o_event_list.Rows.Add(rowObjectArray3)
+                                        frm_Data.o_event_list.Rows.Add(rowObjectArray3)
                                     End If
 
                                 Next

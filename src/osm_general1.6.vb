@@ -34,7 +34,7 @@ Partial Public Class osm_general1
 
         ' The start and completion messages are logged only when LOG_LEVEL equals string-table
         ' entry 22668.
-        If LOG_LEVEL = StringTable.GetString(22668) Then
+        If LOG_LEVEL = ApiClient.StringTable.GetString(22668) Then
 
             log("", "save_action_xml: Start execution.")
 
@@ -42,7 +42,7 @@ Partial Public Class osm_general1
 
         Try
 
-            t_total_event_cnt = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count
+            t_total_event_cnt = frm_Data.o_event_list.Rows.Count
 
             ' The old file is deleted before the new one is written, so a failure between here and
             ' the swap leaves no device_file.xml. A failed delete is only logged.
@@ -63,24 +63,24 @@ Partial Public Class osm_general1
             xFile = APPLICATION_XML_FILE_PATH & "device_file_new.xml"
 
             form_clear:
-            ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items.Clear()
+            frm_Data.event_save_list.Items.Clear()
 
             'Loop through existing rows from the device grid view
             'adding each device key once to the 'Save List'
-            For t_x = 0 To ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count - 1
+            For t_x = 0 To frm_Data.o_event_list.Rows.Count - 1
 
                 ' 0 means the key is not yet in the save list; the inner loop sets -1 on a match.
                 i_int = 0
 
-                t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value
+                t_str = frm_Data.o_event_list.Item(0, t_x).Value
                 ' Rows with an empty column 0 never reach the save list and are never written.
-                If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value <> "" Then
+                If frm_Data.o_event_list.Item(0, t_x).Value <> "" Then
 
-                    For x_x = 0 To ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items.Count - 1
+                    For x_x = 0 To frm_Data.event_save_list.Items.Count - 1
 
-                        If ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x) = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value Then
+                        If frm_Data.event_save_list.Items(x_x) = frm_Data.o_event_list.Item(0, t_x).Value Then
 
-                            t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value
+                            t_str = frm_Data.o_event_list.Item(0, t_x).Value
 
                             i_int = -1
                             Exit For
@@ -91,9 +91,9 @@ Partial Public Class osm_general1
 
                     If i_int = 0 Then
 
-                        t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value
+                        t_str = frm_Data.o_event_list.Item(0, t_x).Value
 
-                        t_int = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items.Add(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value)
+                        t_int = frm_Data.event_save_list.Items.Add(frm_Data.o_event_list.Item(0, t_x).Value)
 
                     End If
 
@@ -117,9 +117,9 @@ Partial Public Class osm_general1
                 .WriteEndAttribute()
 
                 ' Save-list order decides the order of the outer rows in the file.
-                For x_x = 0 To ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items.Count - 1
+                For x_x = 0 To frm_Data.event_save_list.Items.Count - 1
 
-                    t_str = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x)
+                    t_str = frm_Data.event_save_list.Items(x_x)
 
                     ' A failure for one key is logged and the loop moves on to the next key after
                     ' a one-second pause. Thread.Sleep blocks the calling thread for that second.
@@ -127,69 +127,69 @@ Partial Public Class osm_general1
 
                         ' Only the first grid row with this key writes the outer row; the Exit For
                         ' below ends the search.
-                        For t_x = 0 To ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count - 1
+                        For t_x = 0 To frm_Data.o_event_list.Rows.Count - 1
 
-                            t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value
+                            t_str = frm_Data.o_event_list.Item(0, t_x).Value
 
-                            If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value <> "" Then
+                            If frm_Data.o_event_list.Item(0, t_x).Value <> "" Then
 
-                                sTempString = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value & "-DEV-" & ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x)
+                                sTempString = frm_Data.o_event_list.Item(0, t_x).Value & "-DEV-" & frm_Data.event_save_list.Items(x_x)
 
-                                If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x) Then
+                                If frm_Data.o_event_list.Item(0, t_x).Value = frm_Data.event_save_list.Items(x_x) Then
 
                                     .WriteStartElement("row")
                                     ' In the outer row only event_key, title and device_id are
                                     ' encrypted. Every encrypted field in this method uses the
                                     ' same passPhrase, salt, hash, iterations, IV and key size.
-                                    .WriteElementString("event_key", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-                                    .WriteElementString("title", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(1, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-                                    .WriteElementString("device_id", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(2, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                    .WriteElementString("event_key", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(0, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                    .WriteElementString("title", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(1, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                    .WriteElementString("device_id", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(2, t_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                     ' kilowatt is always written empty in the outer row, and
                                     ' column 3 is never read.
                                     .WriteElementString("kilowatt", "")
-                                    .WriteElementString("battery", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(4, t_x).Value)
-                                    .WriteElementString("state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(5, t_x).Value)
-                                    .WriteElementString("type", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(6, t_x).Value)
-                                    .WriteElementString("token", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(7, t_x).Value)
-                                    .WriteElementString("net_id", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(8, t_x).Value)
-                                    .WriteElementString("parent_id", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(9, t_x).Value)
-                                    .WriteElementString("online", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(10, t_x).Value)
-                                    .WriteElementString("dev_signal", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(11, t_x).Value)
-                                    .WriteElementString("mac_address", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(12, t_x).Value)
+                                    .WriteElementString("battery", frm_Data.o_event_list.Item(4, t_x).Value)
+                                    .WriteElementString("state", frm_Data.o_event_list.Item(5, t_x).Value)
+                                    .WriteElementString("type", frm_Data.o_event_list.Item(6, t_x).Value)
+                                    .WriteElementString("token", frm_Data.o_event_list.Item(7, t_x).Value)
+                                    .WriteElementString("net_id", frm_Data.o_event_list.Item(8, t_x).Value)
+                                    .WriteElementString("parent_id", frm_Data.o_event_list.Item(9, t_x).Value)
+                                    .WriteElementString("online", frm_Data.o_event_list.Item(10, t_x).Value)
+                                    .WriteElementString("dev_signal", frm_Data.o_event_list.Item(11, t_x).Value)
+                                    .WriteElementString("mac_address", frm_Data.o_event_list.Item(12, t_x).Value)
 
                                     'Save the fields for individuals from inside the family.
-                                    For sub_family_member_x = 0 To ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count - 1
+                                    For sub_family_member_x = 0 To frm_Data.o_event_list.Rows.Count - 1
 
-                                        t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value
+                                        t_str = frm_Data.o_event_list.Item(0, sub_family_member_x).Value
 
                                         ' This scan covers all grid rows again, including the one
                                         ' just written, so every row sharing the key can add a
                                         ' child row. Those rows stay nested in the outer row until
                                         ' the WriteEndElement after both scans.
-                                        If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value <> "" Then
+                                        If frm_Data.o_event_list.Item(0, sub_family_member_x).Value <> "" Then
 
-                                            t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value & "-DEV-" & ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x)
+                                            t_str = frm_Data.o_event_list.Item(0, sub_family_member_x).Value & "-DEV-" & frm_Data.event_save_list.Items(x_x)
 
-                                            If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x) Then
+                                            If frm_Data.o_event_list.Item(0, sub_family_member_x).Value = frm_Data.event_save_list.Items(x_x) Then
 
-                                                t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(16, sub_family_member_x).Value
+                                                t_str = frm_Data.o_event_list.Item(16, sub_family_member_x).Value
 
                                                 ' A child row from this scan is written only when
                                                 ' column 16 is non-empty. Its event_key comes from
                                                 ' column 15, not column 0.
-                                                If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(16, sub_family_member_x).Value <> "" Then
+                                                If frm_Data.o_event_list.Item(16, sub_family_member_x).Value <> "" Then
 
                                                     .WriteStartElement("row")
 
-                                                    .WriteElementString("event_key", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(15, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-                                                    .WriteElementString("title", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(16, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    .WriteElementString("event_key", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(15, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    .WriteElementString("title", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(16, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                                     ' In child rows device_id is written unencrypted,
                                                     ' unlike in the outer row.
-                                                    .WriteElementString("device_id", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(17, sub_family_member_x).Value)
-                                                    .WriteElementString("decription", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(18, sub_family_member_x).Value)
-                                                    .WriteElementString("kilowatt", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(19, sub_family_member_x).Value)
-                                                    .WriteElementString("battery", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(20, sub_family_member_x).Value)
-                                                    .WriteElementString("state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(21, sub_family_member_x).Value)
+                                                    .WriteElementString("device_id", frm_Data.o_event_list.Item(17, sub_family_member_x).Value)
+                                                    .WriteElementString("decription", frm_Data.o_event_list.Item(18, sub_family_member_x).Value)
+                                                    .WriteElementString("kilowatt", frm_Data.o_event_list.Item(19, sub_family_member_x).Value)
+                                                    .WriteElementString("battery", frm_Data.o_event_list.Item(20, sub_family_member_x).Value)
+                                                    .WriteElementString("state", frm_Data.o_event_list.Item(21, sub_family_member_x).Value)
 
                                                     .WriteEndElement()
 
@@ -204,79 +204,79 @@ Partial Public Class osm_general1
                                     ' This second scan covers the same rows and writes a separate
                                     ' child row per match, gated on column 26. One grid row can
                                     ' therefore produce two child rows.
-                                    For sub_family_member_x = 0 To ApiClient.AppHost.Data2.DeviceTables.o_event_list.Rows.Count - 1
+                                    For sub_family_member_x = 0 To frm_Data.o_event_list.Rows.Count - 1
 
-                                        t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value
+                                        t_str = frm_Data.o_event_list.Item(0, sub_family_member_x).Value
 
-                                        If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value <> "" Then
+                                        If frm_Data.o_event_list.Item(0, sub_family_member_x).Value <> "" Then
 
-                                            t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value & "-DEV-" & ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x)
+                                            t_str = frm_Data.o_event_list.Item(0, sub_family_member_x).Value & "-DEV-" & frm_Data.event_save_list.Items(x_x)
 
-                                            If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(0, sub_family_member_x).Value = ApiClient.AppHost.Data2.DeviceTables.event_save_list.Items(x_x) Then
+                                            If frm_Data.o_event_list.Item(0, sub_family_member_x).Value = frm_Data.event_save_list.Items(x_x) Then
 
-                                                t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(25, sub_family_member_x).Value
+                                                t_str = frm_Data.o_event_list.Item(25, sub_family_member_x).Value
 
                                                 ' The gate is column 26 (online), while parent_id
                                                 ' below comes from column 25.
-                                                If ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(26, sub_family_member_x).Value <> "" Then
+                                                If frm_Data.o_event_list.Item(26, sub_family_member_x).Value <> "" Then
 
                                                     .WriteStartElement("row")
 
-                                                    .WriteElementString("parent_id", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(25, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-                                                    .WriteElementString("online", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(26, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    .WriteElementString("parent_id", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(25, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    .WriteElementString("online", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(26, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
 
-                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(27, sub_family_member_x).Value
-                                                    .WriteElementString("dev_signal", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(27, sub_family_member_x).Value)
+                                                    t_str = frm_Data.o_event_list.Item(27, sub_family_member_x).Value
+                                                    .WriteElementString("dev_signal", frm_Data.o_event_list.Item(27, sub_family_member_x).Value)
                                                     '
-                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(28, sub_family_member_x).Value
+                                                    t_str = frm_Data.o_event_list.Item(28, sub_family_member_x).Value
                                                     ' operation_mode is written again further down from
                                                     ' column 33, so this element carries two children of
                                                     ' that name.
-                                                    .WriteElementString("operation_mode", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(28, sub_family_member_x).Value)
+                                                    .WriteElementString("operation_mode", frm_Data.o_event_list.Item(28, sub_family_member_x).Value)
                                                     '
-                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(29, sub_family_member_x).Value
-                                                    .WriteElementString("temperature", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(29, sub_family_member_x).Value)
+                                                    t_str = frm_Data.o_event_list.Item(29, sub_family_member_x).Value
+                                                    .WriteElementString("temperature", frm_Data.o_event_list.Item(29, sub_family_member_x).Value)
                                                     '
-                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(30, sub_family_member_x).Value
-                                                    .WriteElementString("fan_mode", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(30, sub_family_member_x).Value)
-                                                    .WriteElementString("GDO-Terminal", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(31, sub_family_member_x).Value)
-                                                    .WriteElementString("set_temperature", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(32, sub_family_member_x).Value)
+                                                    t_str = frm_Data.o_event_list.Item(30, sub_family_member_x).Value
+                                                    .WriteElementString("fan_mode", frm_Data.o_event_list.Item(30, sub_family_member_x).Value)
+                                                    .WriteElementString("GDO-Terminal", frm_Data.o_event_list.Item(31, sub_family_member_x).Value)
+                                                    .WriteElementString("set_temperature", frm_Data.o_event_list.Item(32, sub_family_member_x).Value)
                                                     '
-                                                    .WriteElementString("operation_mode", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(33, sub_family_member_x).Value)
+                                                    .WriteElementString("operation_mode", frm_Data.o_event_list.Item(33, sub_family_member_x).Value)
                                                     '
-                                                    .WriteElementString("current_temperature", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(34, sub_family_member_x).Value)
-                                                    .WriteElementString("fahrenheit", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(35, sub_family_member_x).Value)
-                                                    .WriteElementString("slot", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(36, sub_family_member_x).Value)
-                                                    .WriteElementString("magnetic_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(37, sub_family_member_x).Value)
-                                                    .WriteElementString("online_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(38, sub_family_member_x).Value)
-                                                    .WriteElementString("loradev_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(39, sub_family_member_x).Value)
-                                                    .WriteElementString("innala_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(40, sub_family_member_x).Value)
-                                                    .WriteElementString("fault", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(41, sub_family_member_x).Value)
-                                                    .WriteElementString("door_left", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(42, sub_family_member_x).Value)
-                                                    .WriteElementString("door_right", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(43, sub_family_member_x).Value)
-                                                    .WriteElementString("state_fault", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(44, sub_family_member_x).Value)
+                                                    .WriteElementString("current_temperature", frm_Data.o_event_list.Item(34, sub_family_member_x).Value)
+                                                    .WriteElementString("fahrenheit", frm_Data.o_event_list.Item(35, sub_family_member_x).Value)
+                                                    .WriteElementString("slot", frm_Data.o_event_list.Item(36, sub_family_member_x).Value)
+                                                    .WriteElementString("magnetic_state", frm_Data.o_event_list.Item(37, sub_family_member_x).Value)
+                                                    .WriteElementString("online_state", frm_Data.o_event_list.Item(38, sub_family_member_x).Value)
+                                                    .WriteElementString("loradev_state", frm_Data.o_event_list.Item(39, sub_family_member_x).Value)
+                                                    .WriteElementString("innala_state", frm_Data.o_event_list.Item(40, sub_family_member_x).Value)
+                                                    .WriteElementString("fault", frm_Data.o_event_list.Item(41, sub_family_member_x).Value)
+                                                    .WriteElementString("door_left", frm_Data.o_event_list.Item(42, sub_family_member_x).Value)
+                                                    .WriteElementString("door_right", frm_Data.o_event_list.Item(43, sub_family_member_x).Value)
+                                                    .WriteElementString("state_fault", frm_Data.o_event_list.Item(44, sub_family_member_x).Value)
                                                     '
-                                                    .WriteElementString("mac_address", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(45, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    .WriteElementString("mac_address", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(45, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                                     '
-                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(45, sub_family_member_x).Value
-                                                    .WriteElementString("blue_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(46, sub_family_member_x).Value)
-                                                    .WriteElementString("green_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(47, sub_family_member_x).Value)
-                                                    .WriteElementString("red_state", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(48, sub_family_member_x).Value)
+                                                    t_str = frm_Data.o_event_list.Item(45, sub_family_member_x).Value
+                                                    .WriteElementString("blue_state", frm_Data.o_event_list.Item(46, sub_family_member_x).Value)
+                                                    .WriteElementString("green_state", frm_Data.o_event_list.Item(47, sub_family_member_x).Value)
+                                                    .WriteElementString("red_state", frm_Data.o_event_list.Item(48, sub_family_member_x).Value)
                                                     '
-                                                    .WriteElementString("color_temp", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(49, sub_family_member_x).Value)
+                                                    .WriteElementString("color_temp", frm_Data.o_event_list.Item(49, sub_family_member_x).Value)
                                                     '
-                                                    .WriteElementString("bright", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(50, sub_family_member_x).Value)
+                                                    .WriteElementString("bright", frm_Data.o_event_list.Item(50, sub_family_member_x).Value)
                                                     '
-                                                    .WriteElementString("online_yolink", ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(51, sub_family_member_x).Value)
+                                                    .WriteElementString("online_yolink", frm_Data.o_event_list.Item(51, sub_family_member_x).Value)
                                                     '
-                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(52, sub_family_member_x).Value
+                                                    t_str = frm_Data.o_event_list.Item(52, sub_family_member_x).Value
                                                     ' In this child row parent_id, online, mac_address,
                                                     ' location and lock_state are encrypted; the other
                                                     ' fields are plain text.
-                                                    .WriteElementString("location", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(52, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    .WriteElementString("location", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(52, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                                     '
-                                                    t_str = ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(53, t_x).Value
-                                                    .WriteElementString("lock_state", RijndaelSimple.Encrypt(ApiClient.AppHost.Data2.DeviceTables.o_event_list.Item(53, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+                                                    t_str = frm_Data.o_event_list.Item(53, t_x).Value
+                                                    .WriteElementString("lock_state", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(53, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
 
                                                     .WriteEndElement()
 
@@ -340,7 +340,7 @@ Partial Public Class osm_general1
         End Try
 
         ' This is also reached when the save failed, since the outer Catch is empty.
-        If LOG_LEVEL = StringTable.GetString(22668) Then
+        If LOG_LEVEL = ApiClient.StringTable.GetString(22668) Then
 
             log("", "save_action_xml: Completed execution.")
 

@@ -1,5 +1,4 @@
 Imports System.Xml
-Imports ApiClient.AppHost.Data2
 
 Partial Public Class osm_general1
 
@@ -139,14 +138,14 @@ Partial Public Class osm_general1
         check_for_device_duplicate = 0
 
         If value <> "" Then
-            For intRows As Integer = 0 To DeviceTables.o_node_list.Rows.Count - 1
+            For intRows As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1
                 ' A row that throws, such as one with an empty cell, is skipped and the search
                 ' goes on.
                 Try
                     'check nodes
-                    If DeviceTables.o_node_list(0, intRows).Value <> "" Then
+                    If frm_Data.o_node_list(0, intRows).Value <> "" Then
                         If search_option = "mac" Then
-                            cell_value = DeviceTables.o_node_list(0, intRows).Value.ToString.ToUpper
+                            cell_value = frm_Data.o_node_list(0, intRows).Value.ToString.ToUpper
 
                             ' Column 0 is compared without regard to case.
                             If cell_value = value.ToUpper Then
@@ -157,9 +156,9 @@ Partial Public Class osm_general1
                         If search_option = "mac" Then
                             ' Only rows marked "object" and "node" whose column 36 is not "ban"
                             ' count, and column 12 must match the value exactly, case included.
-                            If DeviceTables.o_node_list(27, intRows).Value.ToLower = "object" And DeviceTables.o_node_list(13, intRows).Value.ToLower = "node" Then
-                                If DeviceTables.o_node_list(12, intRows).Value = value Then
-                                    If DeviceTables.o_node_list(36, intRows).Value <> "ban" Then
+                            If frm_Data.o_node_list(27, intRows).Value.ToLower = "object" And frm_Data.o_node_list(13, intRows).Value.ToLower = "node" Then
+                                If frm_Data.o_node_list(12, intRows).Value = value Then
+                                    If frm_Data.o_node_list(36, intRows).Value <> "ban" Then
                                         check_for_device_duplicate = -1
                                         Exit Function
                                     End If
@@ -182,25 +181,25 @@ Partial Public Class osm_general1
         get_record_data = ""
         Select Case rec_type.ToUpper
             Case "EVENT"
-                For intRows As Integer = 0 To DeviceTables.o_event_list.Rows.Count - 1
-                    If DeviceTables.o_event_list(0, intRows).Value <> "" Then
+                For intRows As Integer = 0 To frm_Data.o_event_list.Rows.Count - 1
+                    If frm_Data.o_event_list(0, intRows).Value <> "" Then
                         Select Case section.ToUpper
                             ' Select Case runs only the first matching Case, so a section of EVENT
                             ' ends here.
                             Case "EVENT"
                             Case "EVENT"
-                                If DeviceTables.o_event_list(16, intRows).Value = ref_id Then 'field_16 has the event ID number
+                                If frm_Data.o_event_list(16, intRows).Value = ref_id Then 'field_16 has the event ID number
                                     ' Every matching row adds all 54 columns (0 to 53), each
                                     ' followed by a comma, so the text ends with a comma and
                                     ' several matching rows run together.
                                     For i As Integer = 0 To 53
-                                        get_record_data = get_record_data & DeviceTables.o_event_list(i, intRows).Value & ","
+                                        get_record_data = get_record_data & frm_Data.o_event_list(i, intRows).Value & ","
                                     Next i
                                 End If
                             Case "DEVICE"
-                                If DeviceTables.o_event_list(26, intRows).Value = ref_id Then 'field_26 has the device MAC address
+                                If frm_Data.o_event_list(26, intRows).Value = ref_id Then 'field_26 has the device MAC address
                                     For i As Integer = 0 To 53
-                                        get_record_data = get_record_data & DeviceTables.o_event_list(i, intRows).Value & ","
+                                        get_record_data = get_record_data & frm_Data.o_event_list(i, intRows).Value & ","
                                     Next i
                                 End If
 
@@ -237,9 +236,9 @@ Partial Public Class osm_general1
             writer.WriteEndAttribute()
 
             writer.WriteStartElement("general_settings")
-            writer.WriteElementString("osm_login_username", DeviceTables.o_user_config(0, 0).Value)
+            writer.WriteElementString("osm_login_username", frm_Data.o_user_config(0, 0).Value)
             ' The password is written only in encrypted form, never as plain text.
-            writer.WriteElementString("osm_login_password", RijndaelSimple.Encrypt(DeviceTables.o_user_config(1, 0).Value, encryption_variables.passPhrase, encryption_variables.saltValue, encryption_variables.hashAlgorithm, encryption_variables.passwordIterations, encryption_variables.initVector, encryption_variables.keySize)) 'setting
+            writer.WriteElementString("osm_login_password", RijndaelSimple.Encrypt(frm_Data.o_user_config(1, 0).Value, encryption_variables.passPhrase, encryption_variables.saltValue, encryption_variables.hashAlgorithm, encryption_variables.passwordIterations, encryption_variables.initVector, encryption_variables.keySize)) 'setting
             writer.WriteEndElement()
 
             writer.WriteEndElement()

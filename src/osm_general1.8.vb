@@ -1,5 +1,4 @@
 Imports System.Threading
-Imports ApiClient.AppHost.Data2.DeviceTables
 Partial Public Class osm_general1
     ''' <summary>
     ''' Writes the settings rows to pth\saved_configuration.xml. Any failure is logged and
@@ -24,48 +23,48 @@ Partial Public Class osm_general1
             ' The element names below are the stored format, so renaming one changes what the file
             ' holds. Only the rows listed are written. Rows 2, 8 to 10, 12, 13, 24 and 26 are left
             ' out.
-            z1.WriteElementString("changed", o_user_config(0, 0).Value)
+            z1.WriteElementString("changed", frm_Data.o_user_config(0, 0).Value)
             ' Every encrypted field uses the same pass phrase, salt, hash, iteration count, init
             ' vector and key size. Changing any of these leaves values written earlier unreadable.
-            Dim crypto_value As String = o_user_config(1, 0).Value
+            Dim crypto_value As String = frm_Data.o_user_config(1, 0).Value
             '--- pw 
-            z1.WriteElementString("a09", RijndaelSimple.Encrypt(o_user_config(1, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("use_gps", o_user_config(3, 0).Value)
-            If o_user_config(3, 0).Value.Trim = "TRACE" Then log("", "not using gps")
-            z1.WriteElementString("com_port", RijndaelSimple.Encrypt(o_user_config(4, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("use_load_bitmap", o_user_config(5, 0).Value)
-            z1.WriteElementString("split_bitmap_drive_letter", RijndaelSimple.Encrypt(o_user_config(6, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("bitmap_name", RijndaelSimple.Encrypt(o_user_config(7, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("unit_type", o_user_config(11, 0).Value)
-            z1.WriteElementString("splitting_method", RijndaelSimple.Encrypt(o_user_config(14, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("post_processing_method", o_user_config(15, 0).Value)
-            z1.WriteElementString("esp_type", o_user_config(16, 0).Value)
-            Dim saveso3 As String = o_user_config(17, 0).Value
-            z1.WriteElementString("wifi_mode", o_user_config(17, 0).Value)
-            z1.WriteElementString("access_point_mode", o_user_config(18, 0).Value)
-            z1.WriteElementString("access_point_infrastructure", o_user_config(19, 0).Value)
-            z1.WriteElementString("allow_innbf87o_user_config", o_user_config(20, 0).Value)
-            z1.WriteElementString("encrypt_network", o_user_config(21, 0).Value)
-            z1.WriteElementString("ESP_SLAVE_grbl_post_processing", o_user_config(22, 0).Value) ' ESP_SLAVE_grbl_post_processing
-            z1.WriteElementString("special_reset", o_user_config(23, 0).Value)
-            z1.WriteElementString("external_split", o_user_config(25, 0).Value)
-            z1.WriteElementString("thc_connection", o_user_config(27, 0).Value)
-            z1.WriteElementString("lifter_direction", o_user_config(28, 0).Value)
-            z1.WriteElementString("xy_axis_speed", o_user_config(29, 0).Value)
-            z1.WriteElementString("z_axis_speed", o_user_config(30, 0).Value)
+            z1.WriteElementString("a09", RijndaelSimple.Encrypt(frm_Data.o_user_config(1, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("use_gps", frm_Data.o_user_config(3, 0).Value)
+            If frm_Data.o_user_config(3, 0).Value.Trim = "TRACE" Then log("", "not using gps")
+            z1.WriteElementString("com_port", RijndaelSimple.Encrypt(frm_Data.o_user_config(4, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("use_load_bitmap", frm_Data.o_user_config(5, 0).Value)
+            z1.WriteElementString("split_bitmap_drive_letter", RijndaelSimple.Encrypt(frm_Data.o_user_config(6, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("bitmap_name", RijndaelSimple.Encrypt(frm_Data.o_user_config(7, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("unit_type", frm_Data.o_user_config(11, 0).Value)
+            z1.WriteElementString("splitting_method", RijndaelSimple.Encrypt(frm_Data.o_user_config(14, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("post_processing_method", frm_Data.o_user_config(15, 0).Value)
+            z1.WriteElementString("esp_type", frm_Data.o_user_config(16, 0).Value)
+            Dim saveso3 As String = frm_Data.o_user_config(17, 0).Value
+            z1.WriteElementString("wifi_mode", frm_Data.o_user_config(17, 0).Value)
+            z1.WriteElementString("access_point_mode", frm_Data.o_user_config(18, 0).Value)
+            z1.WriteElementString("access_point_infrastructure", frm_Data.o_user_config(19, 0).Value)
+            z1.WriteElementString("allow_innbf87o_user_config", frm_Data.o_user_config(20, 0).Value)
+            z1.WriteElementString("encrypt_network", frm_Data.o_user_config(21, 0).Value)
+            z1.WriteElementString("ESP_SLAVE_grbl_post_processing", frm_Data.o_user_config(22, 0).Value) ' ESP_SLAVE_grbl_post_processing
+            z1.WriteElementString("special_reset", frm_Data.o_user_config(23, 0).Value)
+            z1.WriteElementString("external_split", frm_Data.o_user_config(25, 0).Value)
+            z1.WriteElementString("thc_connection", frm_Data.o_user_config(27, 0).Value)
+            z1.WriteElementString("lifter_direction", frm_Data.o_user_config(28, 0).Value)
+            z1.WriteElementString("xy_axis_speed", frm_Data.o_user_config(29, 0).Value)
+            z1.WriteElementString("z_axis_speed", frm_Data.o_user_config(30, 0).Value)
 
-            Dim save_so31 As String = o_user_config(31, 0).Value
-            z1.WriteElementString("config_start_up_file", RijndaelSimple.Encrypt(o_user_config(31, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("com_startup_script", RijndaelSimple.Encrypt(o_user_config(32, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("com_shutdown_script", RijndaelSimple.Encrypt(o_user_config(33, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("esp_slave_grbl_start_nologo", RijndaelSimple.Encrypt(o_user_config(34, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("esp_slave_grbl_start_version", RijndaelSimple.Encrypt(o_user_config(35, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            Dim save_so31 As String = frm_Data.o_user_config(31, 0).Value
+            z1.WriteElementString("config_start_up_file", RijndaelSimple.Encrypt(frm_Data.o_user_config(31, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("com_startup_script", RijndaelSimple.Encrypt(frm_Data.o_user_config(32, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("com_shutdown_script", RijndaelSimple.Encrypt(frm_Data.o_user_config(33, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("esp_slave_grbl_start_nologo", RijndaelSimple.Encrypt(frm_Data.o_user_config(34, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("esp_slave_grbl_start_version", RijndaelSimple.Encrypt(frm_Data.o_user_config(35, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
 
-            z1.WriteElementString("gcode_max_line_buffer_size", RijndaelSimple.Encrypt(o_user_config(36, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("com_receive_timeout", RijndaelSimple.Encrypt(o_user_config(37, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("routing_channel", o_user_config(38, 0).Value)
-            z1.WriteElementString("jog_cancel_pause", RijndaelSimple.Encrypt(o_user_config(39, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("auto_lift_feedback", RijndaelSimple.Encrypt(o_user_config(40, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("gcode_max_line_buffer_size", RijndaelSimple.Encrypt(frm_Data.o_user_config(36, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("com_receive_timeout", RijndaelSimple.Encrypt(frm_Data.o_user_config(37, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("routing_channel", frm_Data.o_user_config(38, 0).Value)
+            z1.WriteElementString("jog_cancel_pause", RijndaelSimple.Encrypt(frm_Data.o_user_config(39, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            z1.WriteElementString("auto_lift_feedback", RijndaelSimple.Encrypt(frm_Data.o_user_config(40, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
             ' This closes user_config. The next call closes configuration.
             z1.WriteEndElement()
 

@@ -361,29 +361,29 @@ Partial Public Class osm_general1
 
 
         ' Only flags are changed, no rows are removed.
-        For i_event_number = DeviceTables.o_event_list.Rows.Count - 1 To 0 Step -1
+        For i_event_number = frm_Data.o_event_list.Rows.Count - 1 To 0 Step -1
 
             ' Rows with an empty first column are skipped.
-            If DeviceTables.o_event_list.Item(0, i_event_number).Value <> "" Then
+            If frm_Data.o_event_list.Item(0, i_event_number).Value <> "" Then
 
                 event_enabled = 0
 
-                For i_node_number = 0 To DeviceTables.o_node_list.Rows.Count - 1
+                For i_node_number = 0 To frm_Data.o_node_list.Rows.Count - 1
 
-                    If DeviceTables.o_node_list.Item(4, i_node_number).Value <> "" Then
+                    If frm_Data.o_node_list.Item(4, i_node_number).Value <> "" Then
 
                         ' The part of node column 4 before the first "_" is the name matched;
                         ' "cam1_x" matches "cam1".
-                        temp_server_element_array = DeviceTables.o_node_list.Item(4, i_node_number).Value.Split("_")
+                        temp_server_element_array = frm_Data.o_node_list.Item(4, i_node_number).Value.Split("_")
 
-                        event_server_name = DeviceTables.o_event_list.Item(16, i_event_number).Value & "_" & temp_server_element_array(0) & "_" & DeviceTables.o_event_list.Item(26, i_event_number).Value & "_" & temp_server_element_array(0)
+                        event_server_name = frm_Data.o_event_list.Item(16, i_event_number).Value & "_" & temp_server_element_array(0) & "_" & frm_Data.o_event_list.Item(26, i_event_number).Value & "_" & temp_server_element_array(0)
 
                         ' An event is kept if column 16 or column 26 matches any node.
-                        If DeviceTables.o_event_list.Item(16, i_event_number).Value = temp_server_element_array(0) Then
+                        If frm_Data.o_event_list.Item(16, i_event_number).Value = temp_server_element_array(0) Then
                             event_enabled = -1
                         End If
 
-                        If DeviceTables.o_event_list.Item(26, i_event_number).Value = temp_server_element_array(0) Then
+                        If frm_Data.o_event_list.Item(26, i_event_number).Value = temp_server_element_array(0) Then
                             event_enabled = -1
                         End If
 
@@ -395,16 +395,16 @@ Partial Public Class osm_general1
 
                     ' Cameras and server events are turned off in column 18, cloud events in
                     ' column 28; other types are left as they are.
-                    Select Case DeviceTables.o_event_list.Item(16, i_event_number).Value
+                    Select Case frm_Data.o_event_list.Item(16, i_event_number).Value
 
                         Case Is = "cameras"
-                            DeviceTables.o_event_list.Item(18, i_event_number).Value = "no"
+                            frm_Data.o_event_list.Item(18, i_event_number).Value = "no"
 
                         Case Is = "cloud"
-                            DeviceTables.o_event_list.Item(28, i_event_number).Value = "no"
+                            frm_Data.o_event_list.Item(28, i_event_number).Value = "no"
 
                         Case Is = "server"
-                            DeviceTables.o_event_list.Item(18, i_event_number).Value = "no"
+                            frm_Data.o_event_list.Item(18, i_event_number).Value = "no"
 
                     End Select
 

@@ -9,11 +9,11 @@ Partial Public Class osm_general1
     ''' 1). Returns Nothing when no row matches.
     ''' </summary>
     Public Shared Function get_spec_system_device_type(mfg As String, model As String) As Object
-        For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Rows.Count - 1
-            If ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(0, i).Value <> "" Then
-                If ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(0, i).Value = mfg Then
-                    If ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(1, i).Value = model Then
-                        Return (ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(35, i).Value.ToString)
+        For i As Integer = 0 To frm_Data.o_device_specification.Rows.Count - 1
+            If frm_Data.o_device_specification.Item(0, i).Value <> "" Then
+                If frm_Data.o_device_specification.Item(0, i).Value = mfg Then
+                    If frm_Data.o_device_specification.Item(1, i).Value = model Then
+                        Return (frm_Data.o_device_specification.Item(35, i).Value.ToString)
                     End If
                 End If
             End If
@@ -43,23 +43,23 @@ Partial Public Class osm_general1
                     scan_delay = Int(str_split(0)) * 3600
                 End If
             End If
-            For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Rows.Count - 1
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(0, i).Value <> "" Then
-                    If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(2, i).Value = mfg Then
-                        If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(3, i).Value = model Then
-                            Dim new_command As String = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(4, i).Value & "-" & ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(18, i).Value
+            For i As Integer = 0 To frm_Data.o_node_commands.Rows.Count - 1
+                If frm_Data.o_node_commands.Item(0, i).Value <> "" Then
+                    If frm_Data.o_node_commands.Item(2, i).Value = mfg Then
+                        If frm_Data.o_node_commands.Item(3, i).Value = model Then
+                            Dim new_command As String = frm_Data.o_node_commands.Item(4, i).Value & "-" & frm_Data.o_node_commands.Item(18, i).Value
                             ' With a device class given, the first row whose column 4 equals it
                             ' wins. Without one, only the row marked GET_ALL in column 18 is used.
                             If device_class <> "" Then
-                                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(4, i).Value = device_class Then
-                                    scan_delay = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(16, i).Value.ToString
-                                    scan_delay_range = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(17, i).Value.ToString
+                                If frm_Data.o_node_commands.Item(4, i).Value = device_class Then
+                                    scan_delay = frm_Data.o_node_commands.Item(16, i).Value.ToString
+                                    scan_delay_range = frm_Data.o_node_commands.Item(17, i).Value.ToString
                                     Exit For
                                 End If
                             Else
-                                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(18, i).Value = "GET_ALL" Then
-                                    scan_delay = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(16, i).Value.ToString
-                                    scan_delay_range = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(17, i).Value.ToString
+                                If frm_Data.o_node_commands.Item(18, i).Value = "GET_ALL" Then
+                                    scan_delay = frm_Data.o_node_commands.Item(16, i).Value.ToString
+                                    scan_delay_range = frm_Data.o_node_commands.Item(17, i).Value.ToString
                                     Exit For
                                 End If
                             End If
@@ -79,16 +79,16 @@ Partial Public Class osm_general1
     ''' outputs stay unchanged when no row matches.
     ''' </summary>
     Public Shared Sub get_device_and_node_names(node_reference_id As Object, ByRef device_name As Object, ByRef node_name As Object)
-        For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_list.Rows.Count - 1
-            If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(0, i).Value <> "" Then
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(4, i).Value = node_reference_id Then
-                    node_name = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(1, i).Value
-                    For j As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_list.Rows.Count - 1
-                        If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(0, j).Value <> "" Then
+        For i As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1
+            If frm_Data.o_node_list.Item(0, i).Value <> "" Then
+                If frm_Data.o_node_list.Item(4, i).Value = node_reference_id Then
+                    node_name = frm_Data.o_node_list.Item(1, i).Value
+                    For j As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1
+                        If frm_Data.o_node_list.Item(0, j).Value <> "" Then
                             ' Row i passes this test itself once j reaches i, so device_name is
                             ' set, from column 0 of row i, whenever a node matches.
-                            If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(12, i).Value = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(12, j).Value Then
-                                device_name = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(0, i).Value
+                            If frm_Data.o_node_list.Item(12, i).Value = frm_Data.o_node_list.Item(12, j).Value Then
+                                device_name = frm_Data.o_node_list.Item(0, i).Value
                                 Exit Sub
                             End If
                         End If
@@ -103,11 +103,11 @@ Partial Public Class osm_general1
     ''' matches.
     ''' </summary>
     Public Shared Sub get_device_mfg_model(reference_id As Object, ByRef mfg As Object, ByRef model As Object)
-        For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_list.Rows.Count - 1
-            If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(0, i).Value <> "" Then
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(4, i).Value = reference_id Then
-                    mfg = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(47, i).Value
-                    model = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(48, i).Value
+        For i As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1
+            If frm_Data.o_node_list.Item(0, i).Value <> "" Then
+                If frm_Data.o_node_list.Item(4, i).Value = reference_id Then
+                    mfg = frm_Data.o_node_list.Item(47, i).Value
+                    model = frm_Data.o_node_list.Item(48, i).Value
                     Exit Sub
                 End If
             End If
@@ -118,15 +118,15 @@ Partial Public Class osm_general1
     ''' other lookups, rows with an empty column 0 are not skipped.
     ''' </summary>
     Public Shared Sub get_spec_cat_subcat_type(mfg As String, model As String, ByRef cat As String, ByRef subcat As String, ByRef [type] As String)
-        For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Rows.Count - 1
+        For i As Integer = 0 To frm_Data.o_device_specification.Rows.Count - 1
             ' Lets queued form events run between rows so the interface stays responsive during a
             ' long scan.
             Application.DoEvents()
-            If ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(0, i).Value = mfg Then
-                If ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(1, i).Value = model Then
-                    cat = ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(30, i).Value
-                    subcat = ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(31, i).Value
-                    [type] = ApiClient.AppHost.Data2.DeviceTables.o_device_specification.Item(35, i).Value
+            If frm_Data.o_device_specification.Item(0, i).Value = mfg Then
+                If frm_Data.o_device_specification.Item(1, i).Value = model Then
+                    cat = frm_Data.o_device_specification.Item(30, i).Value
+                    subcat = frm_Data.o_device_specification.Item(31, i).Value
+                    [type] = frm_Data.o_device_specification.Item(35, i).Value
                 End If
             End If
         Next
@@ -138,13 +138,13 @@ Partial Public Class osm_general1
     Public Shared Function get_node_command_class(mfg As String, model As String) As Object
         Dim command_class As String = Nothing
         Try
-            For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Rows.Count - 1
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(0, i).Value = "" Then Continue For
+            For i As Integer = 0 To frm_Data.o_node_commands.Rows.Count - 1
+                If frm_Data.o_node_commands.Item(0, i).Value = "" Then Continue For
                 Application.DoEvents()
-                Dim node_command As String = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(0, i).Value & " / " & mfg
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(2, i).Value.ToString.ToUpper = mfg.ToUpper Then
-                    If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(3, i).Value.ToString.ToUpper = model.ToUpper Then
-                        command_class = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(4, i).Value
+                Dim node_command As String = frm_Data.o_node_commands.Item(0, i).Value & " / " & mfg
+                If frm_Data.o_node_commands.Item(2, i).Value.ToString.ToUpper = mfg.ToUpper Then
+                    If frm_Data.o_node_commands.Item(3, i).Value.ToString.ToUpper = model.ToUpper Then
+                        command_class = frm_Data.o_node_commands.Item(4, i).Value
                     End If
                 End If
             Next
@@ -160,14 +160,14 @@ Partial Public Class osm_general1
     Public Shared Function get_device_mode(mfg As String, model As String, cc As String) As Object
         Dim device_mode As String = Nothing
         Try
-            For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Rows.Count - 1
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(0, i).Value = "" Then Continue For
+            For i As Integer = 0 To frm_Data.o_node_commands.Rows.Count - 1
+                If frm_Data.o_node_commands.Item(0, i).Value = "" Then Continue For
                 Application.DoEvents()
-                Dim node_command As String = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(0, i).Value & " / " & mfg
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(2, i).Value.ToString.ToUpper = mfg.ToUpper Then
-                    If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(3, i).Value.ToString.ToUpper = model.ToUpper Then
-                        If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(4, i).Value.ToString.ToUpper = cc.ToUpper Then
-                            device_mode = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(5, i).Value
+                Dim node_command As String = frm_Data.o_node_commands.Item(0, i).Value & " / " & mfg
+                If frm_Data.o_node_commands.Item(2, i).Value.ToString.ToUpper = mfg.ToUpper Then
+                    If frm_Data.o_node_commands.Item(3, i).Value.ToString.ToUpper = model.ToUpper Then
+                        If frm_Data.o_node_commands.Item(4, i).Value.ToString.ToUpper = cc.ToUpper Then
+                            device_mode = frm_Data.o_node_commands.Item(5, i).Value
                         End If
                     End If
                 End If
@@ -183,15 +183,15 @@ Partial Public Class osm_general1
     ''' </summary>
     Public Shared Sub get_node_command_prefix_postfix_strings(mfg As String, model As String, cc As String, ByRef prefix_string As String, ByRef postfix_string As String)
         Try
-            For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Rows.Count - 1
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(0, i).Value = "" Then Continue For
+            For i As Integer = 0 To frm_Data.o_node_commands.Rows.Count - 1
+                If frm_Data.o_node_commands.Item(0, i).Value = "" Then Continue For
                 Application.DoEvents()
-                Dim node_command As String = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(0, i).Value & " / " & mfg
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(2, i).Value.ToString.ToUpper = mfg.ToUpper Then
-                    If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(3, i).Value.ToString.ToUpper = model.ToUpper Then
-                        If ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(4, i).Value.ToString.ToUpper = cc.ToUpper Then
-                            prefix_string = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(14, i).Value
-                            postfix_string = ApiClient.AppHost.Data2.DeviceTables.o_node_commands.Item(15, i).Value
+                Dim node_command As String = frm_Data.o_node_commands.Item(0, i).Value & " / " & mfg
+                If frm_Data.o_node_commands.Item(2, i).Value.ToString.ToUpper = mfg.ToUpper Then
+                    If frm_Data.o_node_commands.Item(3, i).Value.ToString.ToUpper = model.ToUpper Then
+                        If frm_Data.o_node_commands.Item(4, i).Value.ToString.ToUpper = cc.ToUpper Then
+                            prefix_string = frm_Data.o_node_commands.Item(14, i).Value
+                            postfix_string = frm_Data.o_node_commands.Item(15, i).Value
                             Exit For
                         End If
                     End If
@@ -206,11 +206,11 @@ Partial Public Class osm_general1
     ''' when the reference id is not found.
     ''' </summary>
     Public Shared Sub get_node_list_prefix_postfix_strings(reference_id As String, ByRef prefix_string As String, ByRef postfix_string As String)
-        For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_list.Rows.Count - 1
-            If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(0, i).Value <> "" Then
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(4, i).Value = reference_id Then
-                    prefix_string = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(17, i).Value
-                    postfix_string = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(18, i).Value
+        For i As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1
+            If frm_Data.o_node_list.Item(0, i).Value <> "" Then
+                If frm_Data.o_node_list.Item(4, i).Value = reference_id Then
+                    prefix_string = frm_Data.o_node_list.Item(17, i).Value
+                    postfix_string = frm_Data.o_node_list.Item(18, i).Value
                     Exit Sub
                 End If
             End If
@@ -220,11 +220,11 @@ Partial Public Class osm_general1
     ''' The category is read from column 27 and the subcategory from column 13.
     ''' </summary>
     Public Shared Sub get_device_cat_subcat(reference_id As String, ByRef cat As String, ByRef subcat As String)
-        For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_list.Rows.Count - 1
-            If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(0, i).Value <> "" Then
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(4, i).Value = reference_id Then
-                    cat = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(27, i).Value
-                    subcat = ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(13, i).Value
+        For i As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1
+            If frm_Data.o_node_list.Item(0, i).Value <> "" Then
+                If frm_Data.o_node_list.Item(4, i).Value = reference_id Then
+                    cat = frm_Data.o_node_list.Item(27, i).Value
+                    subcat = frm_Data.o_node_list.Item(13, i).Value
                     Exit Sub
                 End If
             End If
@@ -241,11 +241,11 @@ Partial Public Class osm_general1
             Dim test As String() = reference_id.Split("~"c)
             Dim ip_address As String = test(0)
             Dim frame_grabber_url As String = test(1)
-            For i As Integer = 0 To ApiClient.AppHost.Data2.DeviceTables.o_node_list.RowCount - 1
-                If ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(4, i).Value = reference_id Then
+            For i As Integer = 0 To frm_Data.o_node_list.RowCount - 1
+                If frm_Data.o_node_list.Item(4, i).Value = reference_id Then
                     ' The folder name is the part of column 0 that SubStringEx takes between "["
                     ' and " ", placed under SNAPS in the application data path.
-                    dd = (osm_public_variables.APPLICATION_XML_FILE_PATH & "\SNAPS\") & ApiClient.AppHost.Data2.DeviceTables.o_node_list.Item(0, i).Value.SubStringEx("[", " ")
+                    dd = (osm_public_variables.APPLICATION_XML_FILE_PATH & "\SNAPS\") & frm_Data.o_node_list.Item(0, i).Value.SubStringEx("[", " ")
                     Try
                         ' MkDir throws when the folder already exists. The catch treats that the
                         ' same as success, so an existing folder is reused.

@@ -31,4 +31,8 @@ Public Class osm_public_variables
     ''' </summary>
     Public Shared RND As New Random()
     Public Shared connection_count As Integer
+    ''' <summary>
+    ''' Stored by save_device_xml in place of an empty column 3.
+    ''' </summary>
+    Public Const ACQUIRE_IN_PROG As String = "ACQUIRE_IN_PROG"
 End Class
