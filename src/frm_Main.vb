@@ -118,7 +118,7 @@ Partial Public Class frm_Main
         Dim sql As String
         If LICENSE_EXPIRATION_DATE <> "" Then
             ' To Check if License Key has expired.
-            Dim my_date_expiration As Date = (FormatDateTime(CDate(LICENSE_EXPIRATION_DATE), DateFormat.ShortDate))
+            Dim my_date_expiration As Date = (FormatDateTime(CDate(LICENSE_EXPIRATION_DATE), vbShortDate))
             Dim date_difference As Integer = DateDiff(DateInterval.Day, Now, my_date_expiration)
 
             If DateDiff(DateInterval.Day, Now, my_date_expiration) >= 0 Then
@@ -157,7 +157,7 @@ Partial Public Class frm_Main
             Dim rd_licensed_versions As SqlDataReader = command.ExecuteReader()
             VERSION_STATUS = "ACTIVE"
             While rd_licensed_versions.Read()
-                Dim support_expiration_date As Date = (FormatDateTime(CDate(SUPPORT_EXPIRATION_DATE), DateFormat.ShortDate))
+                Dim support_expiration_date As Date = (FormatDateTime(CDate(SUPPORT_EXPIRATION_DATE), vbShortDate))
                 If CInt(DateDiff(DateInterval.Day, support_expiration_date, CDate(rd_licensed_versions("DATE")))) < 0 Then
                     LICENSED_VERSION = rd_licensed_versions("VERSION")
                     Exit While
@@ -166,7 +166,7 @@ Partial Public Class frm_Main
             rd_licensed_versions.Close()
             dbconne1a.Close()
         End If
-        Dim support_expiration_date1 As Date = (FormatDateTime(CDate(SUPPORT_EXPIRATION_DATE), DateFormat.ShortDate))
+        Dim support_expiration_date1 As Date = If(SUPPORT_EXPIRATION_DATE = "", Today, CDate(FormatDateTime(CDate(SUPPORT_EXPIRATION_DATE), vbShortDate)))
         If CInt(DateDiff(DateInterval.Day, Now, support_expiration_date1)) < 0 Then
             If CURRENT_VERSION <> My.Application.Info.Version.ToString Then
                 VERSION_STATUS = "NOT_ACTIVE"
