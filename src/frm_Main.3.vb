@@ -191,14 +191,14 @@ Partial Public Class frm_Main
                             ' The running executable's path is quoted so a path with spaces stays
                             ' one argument.
                             command = """" & Process.GetCurrentProcess().MainModule.FileName.ToLower & """"
-                            o_command_line.Text = (command & " --command=GET_DEVICE --device_name=" & o_device_name.Text & " --mfg_model=" & o_command.Text & "")
+                            o_command_line.Text = (command & " --node=""" & o_device_name.Text & """ --command=""" & o_command.Text & """")
 
                         End If
                     End If
                 Next
             Else
                 command = """" & Process.GetCurrentProcess().MainModule.FileName.ToLower & """"
-                o_command_line.Text = (command & " --command=GET_DEVICE --device_name=" & o_device_name.Text & "")
+                o_command_line.Text = (command & " --node=""" & o_device_name.Text & """")
             End If
         Else
             o_command_line.Text = ("")
