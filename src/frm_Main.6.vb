@@ -60,7 +60,7 @@ Partial Public Class frm_Main
                         ' save_device_xml reads name, serial, class, command and full line back
                         ' from columns 0, 3, 5, 47 and 48, the same positions these values take in
                         ' this argument list.
-                        add_node_list_record(device_name, field_02, field_03, serial_number, field_05, device_class, field_07, field_08, field_09, field_10, "", "", field_13, field_14, field_15, field_16, field_17, field_18, field_19, field_20, field_21, field_22, field_23, field_24, field_25, field_26, field_27, field_28, field_29, field_30, field_31, "", encrypted_string, field_34, field_35, field_36, field_37, field_38, field_39, field_40, field_41, field_42, field_43, field_44, field_45, field_46, field_47, command_text, full_line_command, field_50, field_51, field_52, field_53, field_54, field_55, field_56, field_57, field_58, field_59, field_60, field_61)
+                        osm_general1.add_node_list_record(device_name, field_02, field_03, serial_number, field_05, device_class, field_07, field_08, field_09, field_10, "", "", field_13, field_14, field_15, field_16, field_17, field_18, field_19, field_20, field_21, field_22, field_23, field_24, field_25, field_26, field_27, field_28, field_29, field_30, field_31, "", encrypted_string, field_34, field_35, field_36, field_37, field_38, field_39, field_40, field_41, field_42, field_43, field_44, field_45, field_46, field_47, command_text, full_line_command, field_50, field_51, field_52, field_53, field_54, field_55, field_56, field_57, field_58, field_59, field_60, field_61)
                         o_device_name.Items.Add(device_name)
                     End If
                 Next xmlNode
@@ -81,9 +81,8 @@ Partial Public Class frm_Main
         Try
             Dim sum As String = frm_Data.o_node_list.Rows.Count
 
-            ' With one row or none, the file is never opened, so its contents stay on disk
-            ' unchanged.
-            If frm_Data.o_node_list.Rows.Count <= 1 Then GoTo up_02
+            ' With no row at all, not even the grid's empty new row, the file is never opened.
+            If frm_Data.o_node_list.Rows.Count < 1 Then GoTo up_02
             Try
                 ' set writer
                 Dim writer = New XmlTextWriter(APPLICATION_XML_FILE_PATH & "\" & XML_DEVICES, Nothing)
