@@ -8,7 +8,7 @@ Imports Newtonsoft.Json
 ''' </summary>
 Public Class osm_YoLink
 
-    Private Shared yolink_server_api_uri As String = "https://api.yosmart.com"
+    Private Shared yolink_server_api_uri As String = If(Environment.GetEnvironmentVariable("YOLINK_API_URI"), "https://api.yosmart.com")
     Private Shared client_id As String = "YOUR_CLIENT_ID"
     Private Shared client_secret As String = "YOUR_CLIENT_SECRET"
 
@@ -17,9 +17,9 @@ Public Class osm_YoLink
         ' Entry point for status reads. The server address and credentials are assigned on every
         ' call because get_device_status itself never sets them.
         Try
-            ' These are set through the type name, so they are process-wide. The toggle methods
-            ' and direct calls to get_device_status or set_device_command depend on one of these
-            ' entry points having run first.
+            ' These are set through the type name, so they are process-wide. Direct calls to
+            ' get_device_status or set_device_command depend on one of these entry points (or a
+            ' toggle method) having run first.
             RestApiClient.BaseUrl = yolink_server_api_uri
             RestApiClient.Credentials = New RestApiClient.ApiCredentials(client_id, client_secret)
             get_device_status(serial_number, device_type, device_name, device_id, status, battery, temperature, humidity, state)
@@ -96,7 +96,7 @@ Public Class osm_YoLink
                 Select Case device_type.ToUpper
                     Case "MULTI OUTLET",
                          "MULTI OUTLET 1"
-                        Dim hub As yolink_Hub_info = JsonConvert.DeserializeObject(Of yolink_Hub_info)(New DeviceService().GetDeviceSchedule(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim hub As yolink_Hub_info = JsonConvert.DeserializeObject(Of yolink_Hub_info)(New DeviceService().GetDeviceSchedule(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         ' The hub counts as online only when the reply succeeds and desc is not
                         ' "not connect".
                         If hub.code = "000000" And hub.data.desc <> "not connect" Then
@@ -117,7 +117,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 18",
                          "SINGLE OUTLET 19"
-                        Dim vibration_sensor As yolink_VibrationSensor_info = JsonConvert.DeserializeObject(Of yolink_VibrationSensor_info)(New DeviceService().GetDeviceConfig(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim vibration_sensor As yolink_VibrationSensor_info = JsonConvert.DeserializeObject(Of yolink_VibrationSensor_info)(New DeviceService().GetDeviceConfig(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If vibration_sensor.code = "000000" Then
                             If vibration_sensor.data.online = "true" Then status = "Online"
                             If vibration_sensor.data.online = "false" Then status = "Offline"
@@ -135,7 +135,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 16",
                          "SINGLE OUTLET 17"
-                        Dim door_sensor As yolink_DoorSensor_info = JsonConvert.DeserializeObject(Of yolink_DoorSensor_info)(New DeviceService().GetDeviceHistory(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim door_sensor As yolink_DoorSensor_info = JsonConvert.DeserializeObject(Of yolink_DoorSensor_info)(New DeviceService().GetDeviceHistory(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If door_sensor.code = "000000" Then
                             If door_sensor.data.online = "true" Then status = "Online"
                             If door_sensor.data.online = "false" Then status = "Offline"
@@ -147,7 +147,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 14",
                          "SINGLE OUTLET 15"
-                        Dim plug As yolink_LeakSensor2_info = JsonConvert.DeserializeObject(Of yolink_LeakSensor2_info)(New DeviceService().ControlDevice(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim plug As yolink_LeakSensor2_info = JsonConvert.DeserializeObject(Of yolink_LeakSensor2_info)(New DeviceService().ControlDevice(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If plug.code = "000000" Then
                             If plug.data.online = "true" Then status = "Online"
                             If plug.data.online = "false" Then status = "Offline"
@@ -161,7 +161,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 12",
                          "SINGLE OUTLET 13"
-                        Dim siren As yolink_Siren_info = JsonConvert.DeserializeObject(Of yolink_Siren_info)(New DeviceService().GetDeviceStatus(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim siren As yolink_Siren_info = JsonConvert.DeserializeObject(Of yolink_Siren_info)(New DeviceService().GetDeviceStatus(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If siren.code = "000000" Then
                             ' A siren reports status "READY", not "Online". A failed reply leaves
                             ' status "Offline" and sets state "UNREACHABLE".
@@ -175,7 +175,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 10",
                          "SINGLE OUTLET 11"
-                        Dim cosmoke As yolink_CoSmoke_info = JsonConvert.DeserializeObject(Of yolink_CoSmoke_info)(New DeviceService().SetDeviceState(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim cosmoke As yolink_CoSmoke_info = JsonConvert.DeserializeObject(Of yolink_CoSmoke_info)(New DeviceService().SetDeviceState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If cosmoke.code = "000000" Then
                             ' If no alarm flag below is set, state stays "READY".
                             If cosmoke.data.online Then
@@ -199,7 +199,7 @@ Public Class osm_YoLink
                             state = "UNREACHABLE"
                         End If
                     Case "SINGLE OUTLET 8", "SINGLE OUTLET 9"
-                        Dim thsensor As yolink_THSensor_info = JsonConvert.DeserializeObject(Of yolink_THSensor_info)(New DeviceService().RebootDevice(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim thsensor As yolink_THSensor_info = JsonConvert.DeserializeObject(Of yolink_THSensor_info)(New DeviceService().RebootDevice(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If thsensor.code = "000000" Then
                             If thsensor.data.online Then status = "Online"
                             If thsensor.data.online = "false" Then status = "Offline"
@@ -228,7 +228,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 6",
                          "SINGLE OUTLET 7"
-                        Dim valve As yolink_Valve_info = JsonConvert.DeserializeObject(Of yolink_Valve_info)(New DeviceService().SetDeviceSchedule(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim valve As yolink_Valve_info = JsonConvert.DeserializeObject(Of yolink_Valve_info)(New DeviceService().SetDeviceSchedule(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If valve.code = "000000" Then
                             ' For a valve, status follows the valve position, not connectivity:
                             ' "open" gives Online and "closed" gives Offline. Any other state
@@ -244,7 +244,7 @@ Public Class osm_YoLink
                     Case "MULTI OUTLET 3",
                          "MULTI OUTLET 4",
                          "MULTI OUTLET 5"
-                        Dim motion As yolink_MotionSensor_info = JsonConvert.DeserializeObject(Of yolink_MotionSensor_info)(New DeviceService().GetDeviceAlerts(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim motion As yolink_MotionSensor_info = JsonConvert.DeserializeObject(Of yolink_MotionSensor_info)(New DeviceService().GetDeviceAlerts(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If motion.code = "000000" Then
                             If motion.data.online = "true" Then status = "Online"
                             If motion.data.online = "false" Then status = "Offline"
@@ -259,7 +259,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 2",
                          "SINGLE OUTLET 3"
-                        Dim garage_door_controller As yolink_GarageDoor_Info = JsonConvert.DeserializeObject(Of yolink_GarageDoor_Info)(New DeviceService().ClearDeviceAlerts(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim garage_door_controller As yolink_GarageDoor_Info = JsonConvert.DeserializeObject(Of yolink_GarageDoor_Info)(New DeviceService().ClearDeviceAlerts(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If garage_door_controller.code = "000000" Then
                             ' A successful reply is the only signal for the garage door
                             ' controller. A failure sets state "Offline", and battery and
@@ -273,7 +273,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET",
                          "SINGLE OUTLET 1"
-                        Dim garage_door_sensor As yolink_GarageDoorSensor_info = JsonConvert.DeserializeObject(Of yolink_GarageDoorSensor_info)(New DeviceService().GetDeviceLogs(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim garage_door_sensor As yolink_GarageDoorSensor_info = JsonConvert.DeserializeObject(Of yolink_GarageDoorSensor_info)(New DeviceService().GetDeviceLogs(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If garage_door_sensor.code = "000000" Then
                             If garage_door_sensor.data.online = "true" Then status = "Online"
                             If garage_door_sensor.data.online = "false" Then status = "Offline"
@@ -285,7 +285,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 4",
                          "SINGLE OUTLET 5"
-                        Dim plug As yolink_Plug_info = JsonConvert.DeserializeObject(Of yolink_Plug_info)(New DeviceService().SetDeviceConfig(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+                        Dim plug As yolink_Plug_info = JsonConvert.DeserializeObject(Of yolink_Plug_info)(New DeviceService().SetDeviceConfig(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If plug.code = "000000" Then
                             ' A plug reply carries no online flag, so any successful reply counts
                             ' as Online.
@@ -315,7 +315,7 @@ Public Class osm_YoLink
                 Select Case device_type.ToUpper
                     Case "SINGLE OUTLET 4",
                          "SINGLE OUTLET 5"
-                        Dim response = New DeviceService().SendDeviceCommand(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID, cmd)
+                        Dim response = New DeviceService().SendDeviceCommand(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
                         ' This blocks the calling thread for one second before the reply is
                         ' parsed. On a form's UI thread the window stops responding for that time.
                         Threading.Thread.Sleep(1000)
@@ -329,10 +329,10 @@ Public Class osm_YoLink
                         "SINGLE OUTLET 13"
                         ' The siren reply is not parsed, so status stays "Offline" and state stays
                         ' empty even when the command succeeds.
-                        Dim response = New DeviceService().SendDeviceRequest(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID, cmd)
+                        Dim response = New DeviceService().SendDeviceRequest(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
                     Case "SINGLE OUTLET 6",
                          "SINGLE OUTLET 7"
-                        Dim response = New DeviceService().SendDeviceAction(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID, cmd)
+                        Dim response = New DeviceService().SendDeviceAction(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
                         ' This blocks the calling thread for five seconds, which is longer than
                         ' the plug branch.
                         Threading.Thread.Sleep(5000)
@@ -354,11 +354,13 @@ Public Class osm_YoLink
     ''' reads the device report; on success it sets status "Online" and device_id.
     ''' </summary>
     Public Shared Sub toggle_garage_door_controller(sn As String, ByRef device_id As String, ByRef status As String)
+        RestApiClient.BaseUrl = yolink_server_api_uri
+        RestApiClient.Credentials = New RestApiClient.ApiCredentials(client_id, client_secret)
         Dim json_add_device_response = JsonConvert.DeserializeObject(Of yolink_addYoLinkDevice_info)(New DeviceService().GetDeviceInfo(sn).Content)
         status = "Offline"
         device_id = ""
         If json_add_device_response.code = "000000" Then
-            Dim garage_door_controller As yolink_GarageDoorSensor_info = JsonConvert.DeserializeObject(Of yolink_GarageDoorSensor_info)(New DeviceService().GetDeviceReport(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+            Dim garage_door_controller As yolink_GarageDoorSensor_info = JsonConvert.DeserializeObject(Of yolink_GarageDoorSensor_info)(New DeviceService().GetDeviceReport(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
             If garage_door_controller.code = "000000" Then
                 status = "Online"
                 device_id = json_add_device_response.data.deviceID
@@ -370,11 +372,13 @@ Public Class osm_YoLink
     ''' and device_id.
     ''' </summary>
     Public Shared Sub toggle_valve_controller(sn As String, ByRef device_id As String, ByRef status As String)
+        RestApiClient.BaseUrl = yolink_server_api_uri
+        RestApiClient.Credentials = New RestApiClient.ApiCredentials(client_id, client_secret)
         Dim json_add_device_response = JsonConvert.DeserializeObject(Of yolink_addYoLinkDevice_info)(New DeviceService().GetDeviceInfo(sn).Content)
         status = "Offline"
         device_id = ""
         If json_add_device_response.code = "000000" Then
-            Dim yolink_valve As yolink_Valve_info = JsonConvert.DeserializeObject(Of yolink_Valve_info)(New DeviceService().GetDeviceReport(sn, json_add_device_response.data.token, json_add_device_response.data.deviceID).Content)
+            Dim yolink_valve As yolink_Valve_info = JsonConvert.DeserializeObject(Of yolink_Valve_info)(New DeviceService().GetDeviceReport(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
             If yolink_valve.code = "000000" Then
                 status = "Online"
                 device_id = json_add_device_response.data.deviceID
