@@ -275,15 +275,12 @@ Partial Public Class frm_Main
 
             Dim iMenuItem As Integer = mainMenu1.MenuItems.Add(mnuFile)
             Dim iMenuItem0 As Integer = mainMenu1.MenuItems.Add(mnuHelp)
-            ' The handler names do not follow the menu labels. Activate / License opens the user
-            ' guide PDF, Blog / User Guide opens the help dialog, About opens the blog, and Help
-            ' opens frm_crypto2.
             AddHandler menuItem1.Click, AddressOf Me.OnExitClick
-            AddHandler menuItem2.Click, AddressOf Me.OnLaunchAppClick
-            AddHandler menuItem3.Click, AddressOf Me.OnOpenDialogClick
-            AddHandler menuItem4.Click, AddressOf Me.OnOpenLinkClick
+            AddHandler menuItem2.Click, AddressOf Me.OnShowLicenseClick
+            AddHandler menuItem3.Click, AddressOf Me.OnOpenLinkClick
+            AddHandler menuItem4.Click, AddressOf Me.OnOpenDialogClick
             AddHandler menuItem5.Click, AddressOf Me.OnOpenHelpClick
-            AddHandler menuItem6.Click, AddressOf Me.OnShowLicenseClick
+            AddHandler menuItem6.Click, AddressOf Me.OnLaunchAppClick
             Me.Menu = mainMenu1
         Catch ex As Exception
         End Try
@@ -370,7 +367,7 @@ Partial Public Class frm_Main
         End If
         If LICENSE_STATUS = -1 Then
 
-            FILE_NAME = "PrinoFen.XML"
+            FILE_NAME = If(Environment.GetEnvironmentVariable("TELLENO_DOWNLOADS_URI"), "https://torvevan.com/downloads/") & "PrinoFen.XML"
             download_file(FILE_NAME,
                                 APPLICATION_XML_FILE_PATH + "\PrinoFen.XML",
                                 "",
