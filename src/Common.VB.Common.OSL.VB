@@ -693,7 +693,22 @@ Read:
     End Sub
 
     Shared Sub transfer_license(ByVal account_id As String, ByVal license_key As String, ByVal mac_address As String)
+        Try
+            Dim cn_public As SqlConnection
+            Dim cmd_public As SqlCommand
 
+            common_database.get_connectionstrings()
+            cn_public = New SqlConnection(common_database.PUBLIC_CONNECTIONSTRING)
+            cn_public.Open()
+            cmd_public = New SqlCommand("UPDATE devices SET mac_address = @mac_address WHERE account_id = @account_id AND license_key = @license_key", cn_public)
+            cmd_public.Parameters.AddWithValue("@mac_address", If(mac_address, ""))
+            cmd_public.Parameters.AddWithValue("@account_id", If(account_id, ""))
+            cmd_public.Parameters.AddWithValue("@license_key", If(license_key, ""))
+            cmd_public.ExecuteNonQuery()
+            cn_public.Close()
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Shared Function get_web_content(ByVal url)
