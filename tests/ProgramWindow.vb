@@ -6,7 +6,8 @@ Imports System.Reflection
 ''' Runs the program's main window on a UI thread of its own, as the start does (a new thread gets
 ''' new default forms, so a second run is a restart). Licensed, it holds a future licence expiry in
 ''' memory, the state a passed check leaves, and takes it out of the settings file afterwards. Every
-''' message box is answered Yes (or OK) and its text kept.
+''' message box is answered Yes (or OK) and its text kept; every other dialog is closed and kept as
+''' [its name].
 ''' </summary>
 Public Class ProgramWindow
     Public Shared Function Run(ByVal action As Action(Of frm_Main), Optional ByVal licensed As Boolean = True) As List(Of String)
@@ -24,6 +25,9 @@ Public Class ProgramWindow
                                 messages.Add(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
                                 Dim buttons As Button() = f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
                                 buttons.First(Function(b) b IsNot Nothing AndAlso {"Yes", "OK"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                            ElseIf f.Modal Then
+                                messages.Add("[" & f.Name & "]")
+                                f.Close()
                             End If
                         Next
                     End Sub

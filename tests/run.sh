@@ -12,5 +12,6 @@ mono ../stubs/YoLinkCloud/bin/Debug/net48/YoLinkCloud.exe 18080 > bin/Debug/net4
 stand_in=$!
 trap 'kill $stand_in' EXIT
 export YOLINK_API_URI=http://127.0.0.1:18080
+export TELLENO_DOWNLOADS_URI=http://127.0.0.1:18080/downloads/
 cd bin/Debug/net48
 MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe TelleNo.Tests.dll
