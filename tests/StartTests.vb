@@ -6,12 +6,14 @@ Public Class StartTests
     Public Sub StartWithoutLicenceShowsLicenceErrorAndLocksThePanels()
         File.Delete(Path.Combine(Application.StartupPath, "Device_Commands.xml"))
         Dim panelsEnabled As Boolean = True
-        Dim settingsFile As String = ""
+        Dim settingsFile As String = "", title As String = ""
         Dim messages As List(Of String) = ProgramWindow.Run(
             Sub(main)
                 panelsEnabled = main.p_device_information.Enabled Or main.p_device_command.Enabled Or main.p_device_status.Enabled
                 settingsFile = Path.Combine(osm_public_variables.APPLICATION_XML_FILE_PATH, main.XML_FILE)
+                title = main.Text
             End Sub, licensed:=False)
+        Assert.Equal("PrinoFen YoLink - 1.0.0.0", title)
         Assert.Single(messages)
         Assert.StartsWith("Your License Key has not been found", messages(0))
         Assert.NotEqual(-1, common_osl.LICENSE_STATUS)

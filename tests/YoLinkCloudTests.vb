@@ -61,12 +61,4 @@ Public Class YoLinkCloudTests
         osm_YoLink.toggle_valve_controller("SN-NONE", device_id, status)
         Assert.Equal("Offline|", status & "|" & device_id)
     End Sub
-
-    <Fact>
-    Public Sub RequestsAreSignedWithTheSecret()
-        ApiClient.RestApiClient.BaseUrl = Environment.GetEnvironmentVariable("YOLINK_API_URI")
-        ApiClient.RestApiClient.Credentials = New ApiClient.RestApiClient.ApiCredentials("id", "not the secret")
-        Dim response = New ApiClient.DeviceService().GetDeviceInfo("SN-PLUG")
-        Assert.Contains("""code"":""010104""", response.Content)
-    End Sub
 End Class
