@@ -701,7 +701,7 @@ Read:
             cn_public = New SqlConnection(common_database.PUBLIC_CONNECTIONSTRING)
             cn_public.Open()
             cmd_public = New SqlCommand("UPDATE devices SET mac_address = @mac_address WHERE account_id = @account_id AND license_key = @license_key", cn_public)
-            cmd_public.Parameters.AddWithValue("@mac_address", If(mac_address, ""))
+            cmd_public.Parameters.AddWithValue("@mac_address", mac_address)
             cmd_public.Parameters.AddWithValue("@account_id", If(account_id, ""))
             cmd_public.Parameters.AddWithValue("@license_key", If(license_key, ""))
             cmd_public.ExecuteNonQuery()
