@@ -75,6 +75,8 @@ TRYFILE:
                     ps1 = www_presearch.Length
                     For i = 1 To Int(skip)
                         ps2 = www_content.IndexOf(www_presearch)
+                        ' A page without the link is not parsed.
+                        If ps2 = -1 Then Throw New Exception("link not found")
                         www_content = www_content.Substring(ps2 + ps1)
                     Next
                     www_content = www_content.Substring(0, www_content.IndexOf("."))

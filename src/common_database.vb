@@ -109,9 +109,9 @@ Public Class common_database
             If Dir(file_name, FileAttribute.Normal) <> "" Then
 
                 Dim location_password_file As String
-                ' The loop exits only after the Using block completes. If opening the reader
-                ' throws, the loop retries immediately with no delay or limit.
-                While True
+                ' The loop exits once the Using block completes. If opening the reader throws,
+                ' it retries up to five times, 500 ms apart.
+                For attempt As Integer = 1 To 5
                     Try
                         location_password_file = file_name
                         Using sr As StreamReader = New StreamReader(location_password_file)
@@ -126,10 +126,11 @@ Public Class common_database
 
 
                         End Using
-                        Exit While
+                        Exit For
                     Catch ex As Exception
+                        Threading.Thread.Sleep(500)
                     End Try
-                End While
+                Next
 
             End If
 

@@ -210,6 +210,7 @@ Partial Public Class frm_Main
 
 
             Me.o_command.Items.Clear()
+            Me.o_command_list.Items.Clear()
 
             get_operand_and_commands(Me.o_mfg_make.Text, Me.o_mfg_model.Text, Me.o_class.Text, NODE_OPERAND_VALUE, NODE_COMMAND_VALUE, NODE_EXTRA_VALUE)
 

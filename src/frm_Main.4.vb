@@ -317,9 +317,9 @@ Partial Public Class frm_Main
                 fullStringArray = optionsArray(i).Split("|")
 
 
-                ' Each entry must contain a "|". An entry without one has no element 1 and raises
-                ' IndexOutOfRangeException, which also happens when status_options is empty.
-                If fullStringArray(1) <> "" And o_device_status.Text <> "" Then
+                ' An entry without a "|", as in an empty status_options, has no value and is
+                ' skipped.
+                If fullStringArray.Length > 1 AndAlso fullStringArray(1) <> "" And o_device_status.Text <> "" Then
                     If fullStringArray(1).ToUpper = o_device_status.Text.ToUpper Then
                         o_device_status.Text = fullStringArray(0)
 
@@ -342,7 +342,7 @@ Partial Public Class frm_Main
                     ' o_device_status.Text has already been through the first pass. So this pass
                     ' compares option values against the displayed label, not the raw status. When
                     ' nothing matches, the file gets the displayed text unchanged.
-                    If fullStringArray(1) <> "" And o_device_status.Text <> "" Then
+                    If fullStringArray.Length > 1 AndAlso fullStringArray(1) <> "" And o_device_status.Text <> "" Then
                         If fullStringArray(1).ToUpper = o_device_status.Text.ToUpper Then
                             temp_status_file = fullStringArray(0)
                             Exit For

@@ -152,8 +152,10 @@ Partial Public Class frm_Main
                     o_device_name_selected.Text = o_device_name.Text
                     o_mfg_make.Text = frm_Data.o_node_list(47, i).Value
                     o_mfg_model.Text = frm_Data.o_node_list(48, i).Value
-                    o_class.Text = frm_Data.o_node_list(3, i).Value
+                    ' The serial goes in before the class, because a serial change clears the
+                    ' class.
                     o_serial_number.Text = frm_Data.o_node_list(5, i).Value
+                    o_class.Text = frm_Data.o_node_list(3, i).Value
                     Exit For
                 End If
             End If

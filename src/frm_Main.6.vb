@@ -15,11 +15,12 @@ Partial Public Class frm_Main
         Dim sum_devices_loaded As Integer = 0
         Dim down_byte_x As Integer = 0
         Dim node_finger As String = frm_Data.o_finger.Item(1, 0).Value
-        frm_Data.o_node_list.Rows.Clear()
         ' Up to five load attempts, 500 ms apart. A pass that finishes without an exception leaves
-        ' the loop through Exit For.
+        ' the loop through Exit For. Each attempt starts from an empty grid and drop-down.
         For retry = 1 To 5
             Try
+                frm_Data.o_node_list.Rows.Clear()
+                o_device_name.Items.Clear()
                 Dim xmlDocument As New XmlDocument()
                 xmlDocument.Load(APPLICATION_XML_FILE_PATH & "\" & XML_DEVICES)
                 Dim xmlNodeList As XmlNodeList = xmlDocument.GetElementsByTagName("DEVICE")
@@ -66,8 +67,8 @@ Partial Public Class frm_Main
                 Next xmlNode
                 Exit For
             Catch ex As Exception
-                ' After the fifth failure the method simply returns, keeping whatever rows were
-                ' added before the exception.
+                ' After the fifth failure the method simply returns, keeping whatever rows that
+                ' attempt added before the exception.
                 log("", "failed device load attempt " & retry)
                 Thread.Sleep(500)
             End Try

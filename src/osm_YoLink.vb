@@ -327,9 +327,13 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 12",
                         "SINGLE OUTLET 13"
-                        ' The siren reply is not parsed, so status stays "Offline" and state stays
-                        ' empty even when the command succeeds.
                         Dim response = New DeviceService().SendDeviceRequest(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
+                        Dim siren As yolink_Siren_info = JsonConvert.DeserializeObject(Of yolink_Siren_info)(response.Content)
+                        If siren.code = "000000" Then
+                            status = "Online"
+                            device_id = json_add_device_response.data.deviceID
+                            state = siren.data.state
+                        End If
                     Case "SINGLE OUTLET 6",
                          "SINGLE OUTLET 7"
                         Dim response = New DeviceService().SendDeviceAction(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)

@@ -143,11 +143,14 @@ Partial Public Class osm_general1
 
             Dim new_volume As Integer
             ' The volume is scaled from a percentage to the 0 to 65535 range, e.g. 50 gives
-            ' 32767.5, which rounds to even as 32768, and 100 gives 65535. A blank or non-numeric
-            ' speaker_volume throws here, outside any Try.
-            new_volume = 65535 * (CInt(speaker_volume) / 100)
+            ' 32767.5, which rounds to even as 32768, and 100 gives 65535. A blank
+            ' speaker_volume keeps the default volume; a non-numeric one throws here, outside any
+            ' Try.
+            If speaker_volume & "" <> "" Then
+                new_volume = 65535 * (CInt(speaker_volume) / 100)
 
-            Dim X As Integer = Shell(APPLICATION_XML_FILE_PATH & "\nircmd.exe setsysvolume " & new_volume, vbHide, True)
+                Dim X As Integer = Shell(APPLICATION_XML_FILE_PATH & "\nircmd.exe setsysvolume " & new_volume, vbHide, True)
+            End If
 
             'wait for the above applications to finish running before continuing processing
             Dim x1 = Shell(APPLICATION_XML_FILE_PATH & "\voice.exe " & Chr(34) & Strings.Replace(msg & "", Chr(34), "'") & Chr(34), vbHide, True)

@@ -237,8 +237,9 @@ Partial Public Class osm_general1
             ' first that completes.
             For i = 1 To 3
                If osm_public_variables.LOG_LEVEL = "DETAIL" Then log(, "CONTROLLER COUNT:" & CStr(i))
+               Dim writer As XmlTextWriter = Nothing
                Try
-                  Dim writer As New XmlTextWriter(osm_public_variables.APPLICATION_XML_FILE_PATH & "\" & file_name, Nothing)
+                  writer = New XmlTextWriter(osm_public_variables.APPLICATION_XML_FILE_PATH & "\" & file_name, Nothing)
                   writer.Indentation = 2
                   writer.Formatting = System.Xml.Formatting.Indented
                   writer.WriteStartDocument()
@@ -292,6 +293,8 @@ Partial Public Class osm_general1
                   writer.Close()
                   Exit For
                Catch ex As Exception
+                  ' A failed attempt closes its file, so the next attempt can open it again.
+                  If writer IsNot Nothing Then writer.Close()
                   log(, "1004 TRAP ERROR: ")
                   Thread.Sleep(500)
                End Try

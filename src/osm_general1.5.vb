@@ -24,8 +24,6 @@ Partial Public Class osm_general1
         Dim intValue As Integer
         Try
             Dim oFilename As String = "ACTIONS.xml"
-            ' The table is cleared once, before the retry loop, not at the start of each attempt.
-            frm_Data.o_event_list.Rows.Clear()
             ' Makes up to five attempts with a 500 ms pause after each failure, so a file that
             ' never opens costs about 2.5 seconds of sleeping on top of the load times.
             For zi = 1 To 5
@@ -37,6 +35,9 @@ Partial Public Class osm_general1
                 End If
 
                 Try
+                    ' The table is cleared at the start of each attempt, so a failed attempt
+                    ' leaves no rows behind for the next one.
+                    frm_Data.o_event_list.Rows.Clear()
 
                     Dim filename As String = osm_public_variables.APPLICATION_XML_FILE_PATH & "\" & oFilename
 
@@ -186,6 +187,7 @@ Partial Public Class osm_general1
                                         ' rule.
                                         myValue14 = ""
                                         myValue15 = ""
+                                        myValue16 = ""
                                         myValue17 = ""
                                         myValue18 = ""
                                         myValue19 = ""
@@ -233,7 +235,7 @@ Partial Public Class osm_general1
                                         ' Writes the header row here when a rule's first child row
                                         ' is a condition rather than an event.
                                         If intValue = (-1) Then
-                                            Dim rowObjectArray = New Object() {myValue, myValue2, myValue3, myValue4, myValue5, myValue6, myValue7, myValue8, myValue9, myValue10, myValue11, myValue12, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
+                                            Dim rowObjectArray = New Object() {myValue, myValue2, myValue3, myValue4, myValue5, myValue6, myValue7, myValue8, myValue9, myValue10, myValue11, myValue12, myValue13, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
                                             Dim index As Integer = frm_Data.o_event_list.Rows.Add(rowObjectArray)
                                             intValue = 0
                                         End If
@@ -241,6 +243,7 @@ Partial Public Class osm_general1
                                         ' condition is read.
                                         myValue22 = ""
                                         myValue23 = ""
+                                        myValue24 = ""
                                         myValue25 = ""
                                         myValue26 = ""
                                         myValue27 = ""
@@ -422,9 +425,8 @@ Partial Public Class osm_general1
                 End If
             Next
         Catch ex As Exception
-            ' Handles failures outside the per-attempt handler, such as clearing the table or
-            ' writing a log line. A missing file is normally caught by the inner handler instead
-            ' of reaching here.
+            ' Handles failures outside the per-attempt handler, such as writing a log line. A
+            ' missing file is normally caught by the inner handler instead of reaching here.
             log("", "unable to locate file. please place a copy of the xml file, ACTIONS.xml in the specified directory." & ex.ToString)
 
         End Try

@@ -18,8 +18,8 @@ Partial Public Class osm_general1
     ''' <summary>
     ''' Rewrites device_file.xml from the o_event_list grid. It writes one outer row per distinct
     ''' column-0 key, taken from the first grid row with that key, and nests child rows from every
-    ''' grid row that shares the key. The outer Catch swallows every error, so callers get no signal
-    ''' that the save failed.
+    ''' grid row that shares the key. The outer Catch logs a failed save and skips the completion
+    ''' message.
     ''' </summary>
     Public Shared Sub save_action_xml()
         Dim sINFO(9) As String
@@ -31,6 +31,7 @@ Partial Public Class osm_general1
         Dim xFile As String
         Dim t_x As Integer
         Dim t_total_event_cnt As String
+        Dim open_rows As Integer
 
         ' The start and completion messages are logged only when LOG_LEVEL equals string-table
         ' entry 22668.
@@ -46,11 +47,11 @@ Partial Public Class osm_general1
 
             ' The old file is deleted before the new one is written, so a failure between here and
             ' the swap leaves no device_file.xml. A failed delete is only logged.
-            If Dir(APPLICATION_XML_FILE_PATH & "device_file.xml") <> "" Then
+            If Dir(APPLICATION_XML_FILE_PATH & "\device_file.xml") <> "" Then
 
                 Try
 
-                    Kill(APPLICATION_XML_FILE_PATH & "device_file.xml")
+                    Kill(APPLICATION_XML_FILE_PATH & "\device_file.xml")
 
                 Catch ex As Exception
 
@@ -60,7 +61,7 @@ Partial Public Class osm_general1
 
             End If
 
-            xFile = APPLICATION_XML_FILE_PATH & "device_file_new.xml"
+            xFile = APPLICATION_XML_FILE_PATH & "\device_file_new.xml"
 
             form_clear:
             frm_Data.event_save_list.Items.Clear()
@@ -138,6 +139,7 @@ Partial Public Class osm_general1
                                 If frm_Data.o_event_list.Item(0, t_x).Value = frm_Data.event_save_list.Items(x_x) Then
 
                                     .WriteStartElement("row")
+                                    open_rows = 1
                                     ' In the outer row only event_key, title and device_id are
                                     ' encrypted. Every encrypted field in this method uses the
                                     ' same passPhrase, salt, hash, iterations, IV and key size.
@@ -180,6 +182,7 @@ Partial Public Class osm_general1
                                                 If frm_Data.o_event_list.Item(16, sub_family_member_x).Value <> "" Then
 
                                                     .WriteStartElement("row")
+                                                    open_rows = 2
 
                                                     .WriteElementString("event_key", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(15, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                                     .WriteElementString("title", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(16, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
@@ -192,6 +195,7 @@ Partial Public Class osm_general1
                                                     .WriteElementString("state", frm_Data.o_event_list.Item(21, sub_family_member_x).Value)
 
                                                     .WriteEndElement()
+                                                    open_rows = 1
 
                                                 End If
 
@@ -221,6 +225,7 @@ Partial Public Class osm_general1
                                                 If frm_Data.o_event_list.Item(26, sub_family_member_x).Value <> "" Then
 
                                                     .WriteStartElement("row")
+                                                    open_rows = 2
 
                                                     .WriteElementString("parent_id", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(25, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
                                                     .WriteElementString("online", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(26, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
@@ -279,6 +284,7 @@ Partial Public Class osm_general1
                                                     .WriteElementString("lock_state", RijndaelSimple.Encrypt(frm_Data.o_event_list.Item(53, sub_family_member_x).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
 
                                                     .WriteEndElement()
+                                                    open_rows = 1
 
                                                 End If
 
@@ -291,6 +297,7 @@ Partial Public Class osm_general1
                                     ' The outer row closes only after both child scans, so all
                                     ' child rows are nested inside it.
                                     .WriteEndElement()
+                                    open_rows = 0
 
                                     Exit For
 
@@ -303,6 +310,12 @@ Partial Public Class osm_general1
                     Catch ex As Exception
 
                         log("", "save_action_xml: Event key not found for {0}")
+
+                        ' Closes the rows this key left open, so the next key's row is not
+                        ' nested inside them.
+                        For open_rows = open_rows To 1 Step -1
+                            .WriteEndElement()
+                        Next
 
                         Thread.Sleep(1000)
 
@@ -319,17 +332,13 @@ Partial Public Class osm_general1
                     ' same path as device_file_new.xml, so this Rename moves the new file to
                     ' device_file.xml. It throws if device_file.xml still exists, which happens
                     ' when the delete near the top failed.
-                    Rename(APPLICATION_XML_FILE_PATH & "device_file_new.xml", APPLICATION_XML_FILE_PATH & "device_file.xml")
-
-                    Rename(xFile, APPLICATION_XML_FILE_PATH & "device_file_new.xml")
-
-                    Kill(APPLICATION_XML_FILE_PATH & "device_file.xml")
+                    Rename(APPLICATION_XML_FILE_PATH & "\device_file_new.xml", APPLICATION_XML_FILE_PATH & "\device_file.xml")
 
                 Catch ex As Exception
 
                     ' Any exception in the swap lands here and moves device_file.xml back to the
                     ' _new name. An exception from this Rename is caught by the outer Try.
-                    Rename(APPLICATION_XML_FILE_PATH & "device_file.xml", APPLICATION_XML_FILE_PATH & "device_file_new.xml")
+                    Rename(APPLICATION_XML_FILE_PATH & "\device_file.xml", APPLICATION_XML_FILE_PATH & "\device_file_new.xml")
 
                 End Try
 
@@ -337,9 +346,13 @@ Partial Public Class osm_general1
 
         Catch ex As Exception
 
+            ' A failed save is logged and ends here, so completion is logged only for a save that
+            ' went through.
+            log("", "save_action_xml: Save failed. " & ex.ToString)
+            Exit Sub
+
         End Try
 
-        ' This is also reached when the save failed, since the outer Catch is empty.
         If LOG_LEVEL = ApiClient.StringTable.GetString(22668) Then
 
             log("", "save_action_xml: Completed execution.")

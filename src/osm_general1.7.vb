@@ -184,9 +184,6 @@ Partial Public Class osm_general1
                 For intRows As Integer = 0 To frm_Data.o_event_list.Rows.Count - 1
                     If frm_Data.o_event_list(0, intRows).Value <> "" Then
                         Select Case section.ToUpper
-                            ' Select Case runs only the first matching Case, so a section of EVENT
-                            ' ends here.
-                            Case "EVENT"
                             Case "EVENT"
                                 If frm_Data.o_event_list(16, intRows).Value = ref_id Then 'field_16 has the event ID number
                                     ' Every matching row adds all 54 columns (0 to 53), each

@@ -99,14 +99,14 @@ Partial Public Class osm_general1
                 Case "save_last_good"
                     ' Dir returns "" when the file does not exist, and then nothing is copied.
                     ' FileCopy overwrites a target that already exists.
-                    If Dir(lggod) <> "" Then
-                        FileCopy(lggod, dirname)
+                    If Dir(dirname) <> "" Then
+                        FileCopy(dirname, lggod)
                         retval = -1
                     End If
 
                 Case "restore_last_good"
-                    If Dir(dirname) <> "" Then
-                        FileCopy(dirname, lggod)
+                    If Dir(lggod) <> "" Then
+                        FileCopy(lggod, dirname)
                         retval = -1
                     End If
 

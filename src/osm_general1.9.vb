@@ -16,6 +16,8 @@ Partial Public Class osm_general1
             url = url.replace(vbCrLf, "").replace(vbLf, "")
 
             u_parts = url.Split("/")
+            ' Without a scheme and "//" there is no host part, so the address is inaccessible.
+            If u_parts.Length < 3 Then Return "Inaccessible"
             url = u_parts(0) & "//" & u_parts(2)
 
             ' With no path segment u_parts(3) does not exist, and the Try leaves url as scheme and

@@ -34,14 +34,20 @@ Public Class CommandRunTests
 
     <Fact>
     Public Sub GetStatusShowsTheTablesPrefixAndPostfixAroundTheStatus()
-        Dim label As String = ""
+        Dim label As String = "", withoutOptions As String = ""
         ProgramWindow.Run(
             Sub(main)
                 PickDevice(main, "Porch Plug", "SP2", "SN-PLUG", "Switch (Binary)", "ON")
                 main.b_get_status.PerformClick()
                 label = main.o_device_status.Text
+                For Each row As DataGridViewRow In Global.TelleNo.My.MyProject.Forms.frm_Data.o_node_commands.Rows
+                    If CStr(row.Cells(3).Value) = "SP2" Then row.Cells(13).Value = ""
+                Next
+                main.b_get_status.PerformClick()
+                withoutOptions = main.o_device_status.Text
             End Sub)
         Assert.Equal("PLUG " & ApiClient.StringTable.GetString(36858), label)
+        Assert.Equal(label, withoutOptions)
     End Sub
 
     <Fact>

@@ -43,6 +43,30 @@ Public Class CommandTableTests
     End Sub
 
     <Fact>
+    Public Sub ACommandOfTheSecondDeviceGivesItsOwnValueNotTheFirstDevicesOne()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "telleno-same-commands")
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "PrinoFen.XML"),
+            "<NODE_COMMANDS><COMMAND><key>K1</key><make>Yolink</make><model>Fan</model><class>Fan</class><mode>SENSOR</mode><commands>ON|one</commands></COMMAND>" &
+            "<COMMAND><key>K2</key><make>Yolink</make><model>Hub</model><class>Hub</class><mode>SENSOR</mode><commands>ON|two</commands></COMMAND></NODE_COMMANDS>")
+        Dim value As String = ""
+        ProgramWindow.Run(
+            Sub(main)
+                osm_public_variables.APPLICATION_XML_FILE_PATH = folder
+                osm_general1.read_node_commands_xml()
+                For Each model As String In {"Fan", "Hub"}
+                    main.o_mfg_model.SelectedItem = model
+                    main.o_device_name.Text = model & " Device"
+                    main.o_serial_number.Text = "SN-" & model
+                    main.o_class.SelectedItem = model
+                Next
+                main.o_command.SelectedItem = "ON"
+                value = GetType(frm_Main).GetMethod("GetSelectedCommand", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {})
+            End Sub)
+        Assert.Equal("two", value)
+    End Sub
+
+    <Fact>
     Public Sub ReadingTheTableReplacesItsRowsAndSkipsRowsWithoutKey()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "telleno-table")
         Directory.CreateDirectory(folder)

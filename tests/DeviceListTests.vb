@@ -51,6 +51,33 @@ Public Class DeviceListTests
     End Sub
 
     <Fact>
+    Public Sub TypingAPickedNameAgainAfterClearLoadsTheDeviceWithItsClass()
+        File.Delete(Path.Combine(Application.StartupPath, "Devices.xml"))
+        Dim typed As String = ""
+        ProgramWindow.Run(
+            Sub(main)
+                SaveDevice(main, "Garage Hub", "Hub", "SN-2", "Hub")
+                main.o_device_name.SelectedItem = "Garage Hub"
+                main.b_clear.PerformClick()
+                main.o_device_name.Text = "Garage Hub"
+                typed = String.Join("|", main.o_mfg_model.Text, main.o_class.Text, main.o_serial_number.Text)
+            End Sub)
+        Assert.Equal("Hub|Hub|SN-2", typed)
+    End Sub
+
+    <Fact>
+    Public Sub ADeviceFileThatFailsPartwayListsItsFirstDevicesOnce()
+        Dim devicesFile As String = Path.Combine(Application.StartupPath, "Devices.xml")
+        File.Delete(devicesFile)
+        Dim restarted As String() = {}
+        ProgramWindow.Run(Sub(main) SaveDevice(main, "Porch Plug", "Garage Door Opener", "SN-1", "Garage Door Opener"))
+        File.WriteAllText(devicesFile, File.ReadAllText(devicesFile).Replace("</DEVICES>", "<DEVICE><A_device_name>not encrypted</A_device_name></DEVICE></DEVICES>"))
+        ProgramWindow.Run(Sub(main) restarted = Names(main))
+        File.Delete(devicesFile)
+        Assert.Equal({"Porch Plug"}, restarted)
+    End Sub
+
+    <Fact>
     Public Sub SavingWithoutSerialIsRefusedAndClearEmptiesTheFields()
         Dim fields As String = "not read"
         Dim messages = ProgramWindow.Run(

@@ -1,5 +1,6 @@
 ''' <summary>
-''' Job 1: the program's own start, without a licence.
+''' Job 1: the program's own start, without a licence, and the connection strings that its version
+''' check reads.
 ''' </summary>
 Public Class StartTests
     <Fact>
@@ -19,5 +20,16 @@ Public Class StartTests
         Assert.NotEqual(-1, common_osl.LICENSE_STATUS)
         Assert.False(panelsEnabled)
         Assert.True(File.Exists(settingsFile), settingsFile)
+    End Sub
+
+    <Fact>
+    Public Sub AConnectionStringFileThatCannotBeOpenedIsGivenUp()
+        Dim locked As String = Path.Combine(Path.GetTempPath(), "telleno-connection.txt")
+        File.WriteAllText(locked, "data source=x")
+        Using holder As New FileStream(locked, FileMode.Open, FileAccess.Read, FileShare.None)
+            Dim reading = Tasks.Task.Run(Function() common_database.read_file_first_line(locked))
+            Assert.True(reading.Wait(TimeSpan.FromSeconds(15)), "read_file_first_line still retries")
+            Assert.Null(reading.Result)
+        End Using
     End Sub
 End Class

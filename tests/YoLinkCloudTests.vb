@@ -46,10 +46,10 @@ Public Class YoLinkCloudTests
     End Sub
 
     <Fact>
-    Public Sub SirenCommandIsSentButItsReplyIsNotRead()
+    Public Sub SirenCommandReadsTheSirensReply()
         Dim device_id As String = "", status As String = "", state As String = ""
         osm_YoLink.yolink_device_command("SN-SIREN", "SINGLE OUTLET 12", device_id, status, state, "on")
-        Assert.Equal("Offline||", String.Join("|", status, device_id, state))
+        Assert.Equal("Online|d-siren|normal", String.Join("|", status, device_id, state))
         Assert.Equal("READY|d-siren|4|||normal", ReadStatus("SN-SIREN", "SINGLE OUTLET 12"))
     End Sub
 
