@@ -14,6 +14,8 @@ Public Class WebPageScraper
         www_presearch = presearch
         www_postsearch = postsearch
         www_skip = skip
+        ' Content left from an earlier call is dropped, so a page that never loads parses as empty.
+        www_content = ""
         ' A value of -1 means still waiting; page_load_complete sets it to 0 once the page
         ' qualifies.
         www_browser_sw = -1
@@ -30,6 +32,7 @@ Public Class WebPageScraper
             i = i + 1
             If i > 10 Then Exit Do
         Loop
+        RemoveHandler www_browser.DocumentCompleted, AddressOf page_load_complete
         Select Case cmd
             Case "search"
                 Try

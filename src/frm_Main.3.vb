@@ -75,9 +75,10 @@ Partial Public Class frm_Main
         Const SOURCE_PROCEDURE As String = "save_xml"
         Const SOURCE_TYPE As String = "application"
 
+        Dim writer As XmlTextWriter = Nothing
         Try
             ' This overwrites the whole file. A Nothing encoding makes XmlTextWriter write UTF-8.
-            Dim writer As XmlTextWriter = New XmlTextWriter(APPLICATION_XML_FILE_PATH & "\" & XML_FILE, Nothing) 'ENCRYPTING
+            writer = New XmlTextWriter(APPLICATION_XML_FILE_PATH & "\" & XML_FILE, Nothing) 'ENCRYPTING
             writer.Indentation = 2
             writer.Formatting = Formatting.Indented
             writer.WriteStartDocument()
@@ -113,6 +114,8 @@ Partial Public Class frm_Main
 
             writer.Close()
         Catch ex As Exception
+            ' A failed save still closes the settings file, so it is not left open.
+            If writer IsNot Nothing Then writer.Close()
             log("", "encryption error - re-entry is required after opening and closing the SSM settings window.") : Threading.Thread.Sleep(500)
         End Try
     End Sub

@@ -310,8 +310,8 @@ Partial Public Class frm_Main
             ' included, must equal a value, ignoring case. So "X" becomes "A".
             optionsArray = status_options.Split("~")
 
-            ' There is no Exit For here. After one replacement, later entries are compared against
-            ' the new label, and a later match can replace it again.
+            ' The first matching entry replaces the label, so a later entry is never compared
+            ' against the new label.
             For i = 0 To optionsArray.Length - 1
 
                 fullStringArray = optionsArray(i).Split("|")
@@ -322,7 +322,7 @@ Partial Public Class frm_Main
                 If fullStringArray.Length > 1 AndAlso fullStringArray(1) <> "" And o_device_status.Text <> "" Then
                     If fullStringArray(1).ToUpper = o_device_status.Text.ToUpper Then
                         o_device_status.Text = fullStringArray(0)
-
+                        Exit For
                     End If
                 End If
             Next

@@ -374,7 +374,7 @@ Partial Public Class frm_Main
 
                 ' Element order is column order: Rows.Add spreads this array across the cells, so
                 ' positions must match the grid columns. Columns 10 and 11 are always written
-                ' blank, and the value passed as placeholder1 is stored at position 33.
+                ' blank, and the value passed as placeholder3 is stored at position 33.
                 l_record = New String() {device_name,
                              node_name,
                              node_location,
@@ -408,7 +408,7 @@ Partial Public Class frm_Main
                              zwave_interview_status,
                              dashboard_value_display,
                              web_url,
-                             placeholder1,
+                             placeholder3,
                              node_active_alert,
                              index_string,
                              cloud_update_flag,

@@ -63,6 +63,8 @@ Partial Public Class frm_Main
                         ' this argument list.
                         osm_general1.add_node_list_record(device_name, field_02, field_03, serial_number, field_05, device_class, field_07, field_08, field_09, field_10, "", "", field_13, field_14, field_15, field_16, field_17, field_18, field_19, field_20, field_21, field_22, field_23, field_24, field_25, field_26, field_27, field_28, field_29, field_30, field_31, "", encrypted_string, field_34, field_35, field_36, field_37, field_38, field_39, field_40, field_41, field_42, field_43, field_44, field_45, field_46, field_47, command_text, full_line_command, field_50, field_51, field_52, field_53, field_54, field_55, field_56, field_57, field_58, field_59, field_60, field_61)
                         o_device_name.Items.Add(device_name)
+                        sum_devices_loaded = sum_devices_loaded + 1
+                        down_byte_x = down_byte_x + xmlNode.OuterXml.Length
                     End If
                 Next xmlNode
                 Exit For

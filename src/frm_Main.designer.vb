@@ -424,7 +424,7 @@ Partial Class frm_Main
         Me.o_class.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.o_class.FormattingEnabled = True
         Me.o_class.ItemHeight = 20
-        Me.o_class.Items.AddRange(New Object() {"Light Switch", "Blink Device", "Leak Detector", "Garage Door Opener", "Garage Door Opener", "Hub", "Hub", "Ceiling Fan", "Sprinkler", "Switch (Binary)", "Switch (Multi-Outlet)", "Thermostat (v2)", "Multi-Outlet", "Fan", "Temperature Sensor"})
+        Me.o_class.Items.AddRange(New Object() {"Light Switch", "Blink Device", "Leak Detector", "Garage Door Opener", "Hub", "Ceiling Fan", "Sprinkler", "Switch (Binary)", "Switch (Multi-Outlet)", "Thermostat (v2)", "Multi-Outlet", "Fan", "Temperature Sensor"})
         Me.o_class.Location = New System.Drawing.Point(189, 159)
         Me.o_class.Name = "o_class"
         Me.o_class.Size = New System.Drawing.Size(325, 28)

@@ -43,11 +43,8 @@ Public Class osm_YoLink
         ' Any exception is caught and discarded, so the caller only ever sees whatever the ByRef
         ' outputs hold at that moment.
         Try
-            ' The token and deviceID from this reply are passed to every per-type request below,
-            ' so this call must come first.
-            Dim json_add_device_response = JsonConvert.DeserializeObject(Of yolink_addYoLinkDevice_info)(New DeviceService().GetDeviceInfo(sn).Content)
-            ' Defaults are assigned only after GetDeviceInfo succeeds. If that call or its parsing
-            ' throws, the outputs keep the values the caller passed in rather than "Offline".
+            ' Defaults are assigned before GetDeviceInfo, so if that call or its parsing throws,
+            ' the outputs read "Offline" rather than the values the caller passed in.
             status = "Offline"
             device_name = ""
             device_id = ""
@@ -57,6 +54,9 @@ Public Class osm_YoLink
             Dim temp_status As Integer = 0
             Dim mode As String = ""
             state = ""
+            ' The token and deviceID from this reply are passed to every per-type request below,
+            ' so this call must come first.
+            Dim json_add_device_response = JsonConvert.DeserializeObject(Of yolink_addYoLinkDevice_info)(New DeviceService().GetDeviceInfo(sn).Content)
             ' Upper-casing lets the labels below match however the caller cased device_type.
             device_type = device_type.ToUpper
             temp_status = 0
@@ -305,10 +305,10 @@ Public Class osm_YoLink
     ''' </summary>
     Public Shared Sub set_device_command(ByVal sn As String, ByVal device_type As String, ByRef device_id As String, ByRef status As String, ByRef state As String, ByVal cmd As String)
         Try
-            Dim json_add_device_response = JsonConvert.DeserializeObject(Of yolink_addYoLinkDevice_info)(New DeviceService().GetDeviceInfo(sn).Content)
             status = "Offline"
             device_id = ""
             state = ""
+            Dim json_add_device_response = JsonConvert.DeserializeObject(Of yolink_addYoLinkDevice_info)(New DeviceService().GetDeviceInfo(sn).Content)
             If json_add_device_response.code = "000000" Then
                 ' Unlike get_device_status, no check is made that the label matches the device
                 ' name the cloud reports.

@@ -53,7 +53,7 @@ Partial Public Class osm_general1
             Next
             If del_sw = -1 Then save_action_xml()
         Catch ex As Exception
-
+            log("", "remove_invalid_actions: " & ex.ToString)
         End Try
     End Sub
 End Class

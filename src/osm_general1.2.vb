@@ -272,11 +272,10 @@ Partial Public Class osm_general1
 
             For i = 0 To frm_Data.o_category_list.Rows.Count - 1
                 If Not frm_Data.o_category_list.Item(0, i).Value = "" Then
-                    ' Only the stored name is trimmed; the category argument is upper-cased but
-                    ' not trimmed before comparing. A Nothing category throws, and nothing is
-                    ' added.
+                    ' The stored name and the category argument are both upper-cased and trimmed
+                    ' before comparing. A Nothing category throws, and nothing is added.
                     Select Case CStr(frm_Data.o_category_list.Item(0, i).Value).ToString.ToUpper.Trim
-                        Case category.ToString.ToUpper
+                        Case category.ToString.ToUpper.Trim
                             category_found = -1
                             Exit For
                     End Select

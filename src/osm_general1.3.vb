@@ -49,7 +49,7 @@ Partial Public Class osm_general1
             o_new_record_data(30) = zwave_interview_status
             o_new_record_data(31) = dashboard_value_display
             o_new_record_data(32) = web_url
-            o_new_record_data(33) = placeholder1
+            o_new_record_data(33) = placeholder3
             o_new_record_data(34) = node_active_alert
             o_new_record_data(35) = index_string
             o_new_record_data(36) = cloud_update_flag

@@ -71,11 +71,12 @@ Partial Public Class osm_general1
          ' Up to three attempts are made. A failed attempt is logged and waits 500 ms, and the
          ' first attempt that completes leaves the loop.
          For i = 1 To 3
+            Dim writer As XmlTextWriter = Nothing
             Try
                ' With one row or fewer no file is written, yet this still counts as success and
                ' ends the retries.
                If frm_Data.o_node_list.Rows.Count > 1 Then
-                  Dim writer As New XmlTextWriter(osm_public_variables.UPDATE_PATH & "\" & file_name, Nothing)
+                  writer = New XmlTextWriter(osm_public_variables.UPDATE_PATH & "\" & file_name, Nothing)
                   writer.Indentation = 2
                   writer.Formatting = System.Xml.Formatting.Indented
                   writer.WriteStartDocument()
@@ -138,6 +139,8 @@ Partial Public Class osm_general1
                End If
                Exit For
             Catch ex As Exception
+               ' A failed attempt closes its file, so the next attempt can open it again.
+               If writer IsNot Nothing Then writer.Close()
                log(, "1001 TRAP ERROR: ")
                Thread.Sleep(500)
             End Try

@@ -57,10 +57,9 @@ Partial Public Class osm_general1
             If delay_range(1) > 3540 Then   'only allow 59 minutes
                 ddl_number_end = 59
             Else
-                ' Dividing with "/" gives a Double that is rounded to the nearest even whole
-                ' number when stored as an Integer, so a top of 90 seconds (1.5) gives 2 and a top
-                ' of 150 (2.5) also gives 2.
-                ddl_number_end = delay_range(1) / 60
+                ' Int drops the part of a minute left over, so a top of 90 seconds (1.5) gives 1
+                ' and a top of 150 (2.5) gives 2.
+                ddl_number_end = Int(delay_range(1) / 60)
             End If
 
             'add another item for now much text for each mathematic value gets created automatically
@@ -99,7 +98,7 @@ Partial Public Class osm_general1
             If delay_range(1) > 86400 Then   'only allow for 24 hours
                 ddl_number_end = 24
             Else
-                ddl_number_end = Int(delay_range(1)) / 3600
+                ddl_number_end = Int(delay_range(1) / 3600)
             End If
 
             'add another item for now much text for each mathematic value gets created automatically
@@ -217,10 +216,11 @@ Partial Public Class osm_general1
             log("", "STARTSAVE SETTINGS TO ")
         End If
 
+        Dim writer As XmlTextWriter = Nothing
         Try
             ' The file is created or overwritten in pth, and a Nothing encoding makes the writer
             ' use UTF-8.
-            Dim writer As XmlTextWriter = New XmlTextWriter(pth & "\" & file_name, Nothing)
+            writer = New XmlTextWriter(pth & "\" & file_name, Nothing)
             writer.Indentation = 2
             writer.Formatting = Formatting.Indented
 
@@ -242,6 +242,8 @@ Partial Public Class osm_general1
             writer.WriteEndDocument()
             writer.Close()
         Catch xcp As Exception
+            ' A failed write still closes the file, so it is not left open.
+            If writer IsNot Nothing Then writer.Close()
             log("", "ERROR creating XML:")
             System.Threading.Thread.Sleep(500)
         End Try

@@ -7,9 +7,10 @@ Partial Public Class osm_general1
     Public Shared Sub save_configuration_xml(pth As String)
         Dim file_name As String = "saved_configuration.xml"
         If LOG_LEVEL = "TRACE" Then log("", "save_configuration_xml")
+        Dim z1 As System.Xml.XmlTextWriter = Nothing
         Try
             ' Passing Nothing as the encoding makes the writer emit UTF-8.
-            Dim z1 As System.Xml.XmlTextWriter = New System.Xml.XmlTextWriter(pth & "\" & file_name, Nothing)
+            z1 = New System.Xml.XmlTextWriter(pth & "\" & file_name, Nothing)
             z1.Indentation = 2
             z1.Formatting = System.Xml.Formatting.Indented
             z1.WriteStartDocument()
@@ -72,6 +73,8 @@ Partial Public Class osm_general1
             z1.WriteEndDocument()
             z1.Close()
         Catch ex As Exception
+            ' A failed write still closes the file, so it is not left open.
+            If z1 IsNot Nothing Then z1.Close()
             log("", "unable to write configuration file")
             Thread.Sleep(500)
         End Try

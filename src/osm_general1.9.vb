@@ -333,15 +333,14 @@ Partial Public Class osm_general1
 
             ' ContentLength must be set before the request stream is opened.
             request.ContentLength = bytes.Length
-            Dim os = request.GetRequestStream()
-            os.Write(bytes, 0, bytes.Length)
-            os.Close()
+            Using os = request.GetRequestStream()
+                os.Write(bytes, 0, bytes.Length)
+            End Using
 
-            Dim response_stream = request.GetResponse().GetResponseStream()
-            Dim reader = New System.IO.StreamReader(response_stream)
-            strReply = reader.ReadToEnd()
-            reader.Close()
-            response_stream.Close()
+            ' The response, its stream and the reader are closed even when reading throws.
+            Using response = request.GetResponse(), response_stream = response.GetResponseStream(), reader = New System.IO.StreamReader(response_stream)
+                strReply = reader.ReadToEnd()
+            End Using
 
             Return strReply
 
