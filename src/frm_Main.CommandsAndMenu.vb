@@ -278,10 +278,10 @@ Partial Public Class frm_Main
             Dim iMenuItem0 As Integer = mainMenu1.MenuItems.Add(mnuHelp)
             AddHandler menuItem1.Click, AddressOf Me.OnExitClick
             AddHandler menuItem2.Click, AddressOf Me.OnShowLicenseClick
-            AddHandler menuItem3.Click, AddressOf Me.OnOpenLinkClick
-            AddHandler menuItem4.Click, AddressOf Me.OnOpenDialogClick
-            AddHandler menuItem5.Click, AddressOf Me.OnOpenHelpClick
-            AddHandler menuItem6.Click, AddressOf Me.OnLaunchAppClick
+            AddHandler menuItem3.Click, AddressOf Me.OnOnlineBlogClick
+            AddHandler menuItem4.Click, AddressOf Me.OnAboutClick
+            AddHandler menuItem5.Click, AddressOf Me.OnLatestReleaseClick
+            AddHandler menuItem6.Click, AddressOf Me.OnHelpClick
             Me.Menu = mainMenu1
         Catch ex As Exception
         End Try
@@ -299,7 +299,7 @@ Partial Public Class frm_Main
 
         End Try
     End Sub
-    Private Sub OnLaunchAppClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim FILE_NAME As String = System.Windows.Forms.Application.StartupPath + "\User-Guide.pdf"
 
         Try
@@ -312,14 +312,14 @@ Partial Public Class frm_Main
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub OnOpenDialogClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnAboutClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim ResultValue As System.Windows.Forms.DialogResult = frm_About.ShowDialog()
         Catch ex As Exception
         End Try
 
     End Sub
-    Private Sub OnOpenLinkClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOnlineBlogClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim FILE_NAME As String = "https://prinofen-yolink.blogspot.com"
             Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(FILE_NAME)
@@ -328,7 +328,7 @@ Partial Public Class frm_Main
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub OnOpenHelpClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnLatestReleaseClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim FILE_NAME As String = "https://prinofen-yolink.blogspot.com/search/label/Latest%20Releases"
             Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(FILE_NAME)
@@ -342,7 +342,7 @@ Partial Public Class frm_Main
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub CheckLicense(ByVal sender As Object, ByVal e As System.EventArgs) Handles b_download_device_commands.Click
+    Private Sub DownloadDeviceCommandsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles b_download_device_commands.Click
         Dim FILE_NAME As String
         Dim CONVERT_LICENSE_EXPIRATION_DATE As Date
         Dim DAYS_UNTIL_TRIAL_EXPIRES As Integer

@@ -1,7 +1,7 @@
 Partial Public Class frm_Main
     Inherits System.Windows.Forms.Form
 
-    Private Sub ValidateLicenseClick(sender As Object, e As EventArgs) Handles b_test_command.Click
+    Private Sub TestCommandClick(sender As Object, e As EventArgs) Handles b_test_command.Click
         Dim data_received() As String
 
         Dim data_transmitted(9) As String
@@ -127,7 +127,7 @@ Partial Public Class frm_Main
         b_get_status.Enabled = True
 
     End Sub
-    Private Sub ResetDeviceSelection(sender As Object, e As EventArgs) Handles o_device_name.SelectedIndexChanged
+    Private Sub OnDeviceNameSelected(sender As Object, e As EventArgs) Handles o_device_name.SelectedIndexChanged
         LoadSelectedDevice()
         BuildCommandLine()
         b_copy_command.Enabled = True
@@ -175,7 +175,7 @@ Partial Public Class frm_Main
 
         BuildCommandLine()
     End Sub
-    Private Sub ClearDeviceFields(sender As Object, e As EventArgs) Handles o_serial_number.TextChanged
+    Private Sub OnSerialNumberChanged(sender As Object, e As EventArgs) Handles o_serial_number.TextChanged
         ' A serial edit clears class and command so they can't stay paired with a different
         ' device.
         If (CLI_SW = 0) Then

@@ -6,7 +6,7 @@ Partial Public Class frm_Main
 #Region "XML Directory & Device"
     Public Sub read_device_xml()
         Dim retry As Integer
-        Dim device_name, serial_number, device_class, command_text, full_line_command As String
+        Dim device_name, serial_number, device_class, mfg_make, mfg_model As String
         Dim field_02, field_03, field_05, field_07, field_08, field_09, field_10 As String
         Dim field_13, field_14, field_15, field_16, field_17, field_18, field_19, field_20, field_21, field_22, field_23, field_24, field_25, field_26, field_27, field_28, field_29, field_30, field_31 As String
         Dim field_34, field_35, field_36, field_37, field_38, field_39, field_40, field_41, field_42, field_43, field_44, field_45, field_46, field_47 As String
@@ -35,8 +35,8 @@ Partial Public Class frm_Main
                         device_name = ""
                         serial_number = ""
                         device_class = ""
-                        command_text = ""
-                        full_line_command = ""
+                        mfg_make = ""
+                        mfg_model = ""
                         ' Children are matched by element name, so their order in the file does
                         ' not matter and other elements are ignored. Each value is decrypted with
                         ' the same parameters save_device_xml uses to encrypt it.
@@ -45,23 +45,24 @@ Partial Public Class frm_Main
                             If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "A_device_name" Then ' AKA device name  provided by yolink
                                 device_name = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
-                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "I_serial_number" Then 'serial number
-                                serial_number = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
-                            End If
-                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "D_class" Then
+                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "I_serial_number" Then 'class
                                 device_class = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
+                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "D_class" Then
+                                serial_number = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
+                            End If
                             If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "G_command" Then
-                                command_text = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
+                                mfg_make = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
                             If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "H_full_line_command" Then
-                                full_line_command = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
+                                mfg_model = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
                         Next
-                        ' save_device_xml reads name, serial, class, command and full line back
-                        ' from columns 0, 3, 5, 47 and 48, the same positions these values take in
-                        ' this argument list.
-                        osm_general1.add_node_list_record(device_name, field_02, field_03, serial_number, field_05, device_class, field_07, field_08, field_09, field_10, "", "", field_13, field_14, field_15, field_16, field_17, field_18, field_19, field_20, field_21, field_22, field_23, field_24, field_25, field_26, field_27, field_28, field_29, field_30, field_31, "", encrypted_string, field_34, field_35, field_36, field_37, field_38, field_39, field_40, field_41, field_42, field_43, field_44, field_45, field_46, field_47, command_text, full_line_command, field_50, field_51, field_52, field_53, field_54, field_55, field_56, field_57, field_58, field_59, field_60, field_61)
+                        ' The element names are the stored format, not what they hold:
+                        ' save_device_xml writes the class (column 3) as I_serial_number, the
+                        ' serial number (column 5) as D_class, the make (47) as G_command and the
+                        ' model (48) as H_full_line_command.
+                        osm_general1.add_node_list_record(device_name, field_02, field_03, device_class, field_05, serial_number, field_07, field_08, field_09, field_10, "", "", field_13, field_14, field_15, field_16, field_17, field_18, field_19, field_20, field_21, field_22, field_23, field_24, field_25, field_26, field_27, field_28, field_29, field_30, field_31, "", encrypted_string, field_34, field_35, field_36, field_37, field_38, field_39, field_40, field_41, field_42, field_43, field_44, field_45, field_46, field_47, mfg_make, mfg_model, field_50, field_51, field_52, field_53, field_54, field_55, field_56, field_57, field_58, field_59, field_60, field_61)
                         o_device_name.Items.Add(device_name)
                         sum_devices_loaded = sum_devices_loaded + 1
                         down_byte_x = down_byte_x + xmlNode.OuterXml.Length
@@ -146,7 +147,7 @@ Partial Public Class frm_Main
                                     End If
                                     '-------------------------- - --
                                     If frm_Data.o_node_list.Item(3, i).Value = "" Then
-                                        ' An empty serial number is stored as ACQUIRE_IN_PROG, so
+                                        ' An empty class (column 3) is stored as ACQUIRE_IN_PROG, so
                                         ' on the next load this device reads back that value
                                         ' rather than an empty string.
                                         writer.WriteElementString("I_serial_number",
@@ -270,7 +271,7 @@ up_02:
         End If
     End Sub
 
-    Private Sub ResetSaveButtonState(sender As Object, e As EventArgs) Handles b_clear.Click
+    Private Sub ClearSelectionClick(sender As Object, e As EventArgs) Handles b_clear.Click
         ClearDeviceFields()
         ' Runs after ClearDeviceFields because clearing the name fires HandleDeviceFieldChanged,
         ' which paints the save button with the updated colour.

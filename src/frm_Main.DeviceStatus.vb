@@ -42,8 +42,8 @@ Partial Public Class frm_Main
         Dim optionsArray(9) As String
         Dim fullStringArray(9) As String
 
-        Dim company_name As String
-        Dim device_name As String
+        Dim operand_list As String
+        Dim option_list As String
         Dim status_options As String
 
         Dim serial_number As String
@@ -304,7 +304,7 @@ Partial Public Class frm_Main
                 End If
             Next
 
-            Call get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, o_class.Text, company_name, device_name, status_options)
+            Call get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, o_class.Text, operand_list, option_list, status_options)
             ' status_options holds entries separated by "~", each written as "label|value". For
             ' example "A|x~B|y" gives two entries. The whole displayed text, prefix and postfix
             ' included, must equal a value, ignoring case. So "X" becomes "A".
@@ -332,7 +332,7 @@ Partial Public Class frm_Main
             If STATUS_SW = True Then
                 temp_status_file = o_device_status.Text
 
-                Call get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, o_class.Text, company_name, device_name, status_options)
+                Call get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, o_class.Text, operand_list, option_list, status_options)
                 optionsArray = status_options.Split("~")
 
                 For i = 0 To optionsArray.Length - 1

@@ -174,7 +174,7 @@ Partial Public Class frm_Main
     ''' Handling TextChanged as well rebuilds the line while a command is typed, not only when one
     ''' is picked.
     ''' </summary>
-    Private Sub OnDeviceNameChanged2(sender As Object, e As EventArgs) Handles o_command.TextChanged
+    Private Sub OnCommandTextChanged(sender As Object, e As EventArgs) Handles o_command.TextChanged
         BuildCommandLine()
     End Sub
 
@@ -287,7 +287,7 @@ Partial Public Class frm_Main
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub OnRefreshDeviceClasses(sender As Object, e As EventArgs) Handles b_get_status.Click
+    Private Sub GetStatusClick(sender As Object, e As EventArgs) Handles b_get_status.Click
         RefreshLicenseAndDeviceStatus()
     End Sub
 End Class

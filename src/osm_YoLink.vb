@@ -96,7 +96,7 @@ Public Class osm_YoLink
                 Select Case device_type.ToUpper
                     Case "MULTI OUTLET",
                          "MULTI OUTLET 1"
-                        Dim hub As yolink_Hub_info = JsonConvert.DeserializeObject(Of yolink_Hub_info)(New DeviceService().GetDeviceSchedule(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim hub As yolink_Hub_info = JsonConvert.DeserializeObject(Of yolink_Hub_info)(New DeviceService().GetHubState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         ' The hub counts as online only when the reply succeeds and desc is not
                         ' "not connect".
                         If hub.code = "000000" And hub.data.desc <> "not connect" Then
@@ -117,7 +117,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 18",
                          "SINGLE OUTLET 19"
-                        Dim vibration_sensor As yolink_VibrationSensor_info = JsonConvert.DeserializeObject(Of yolink_VibrationSensor_info)(New DeviceService().GetDeviceConfig(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim vibration_sensor As yolink_VibrationSensor_info = JsonConvert.DeserializeObject(Of yolink_VibrationSensor_info)(New DeviceService().GetVibrationSensorState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If vibration_sensor.code = "000000" Then
                             If vibration_sensor.data.online = "true" Then status = "Online"
                             If vibration_sensor.data.online = "false" Then status = "Offline"
@@ -135,7 +135,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 16",
                          "SINGLE OUTLET 17"
-                        Dim door_sensor As yolink_DoorSensor_info = JsonConvert.DeserializeObject(Of yolink_DoorSensor_info)(New DeviceService().GetDeviceHistory(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim door_sensor As yolink_DoorSensor_info = JsonConvert.DeserializeObject(Of yolink_DoorSensor_info)(New DeviceService().GetDoorSensorState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If door_sensor.code = "000000" Then
                             If door_sensor.data.online = "true" Then status = "Online"
                             If door_sensor.data.online = "false" Then status = "Offline"
@@ -147,21 +147,21 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 14",
                          "SINGLE OUTLET 15"
-                        Dim plug As yolink_LeakSensor2_info = JsonConvert.DeserializeObject(Of yolink_LeakSensor2_info)(New DeviceService().ControlDevice(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
-                        If plug.code = "000000" Then
-                            If plug.data.online = "true" Then status = "Online"
-                            If plug.data.online = "false" Then status = "Offline"
+                        Dim leak_sensor As yolink_LeakSensor2_info = JsonConvert.DeserializeObject(Of yolink_LeakSensor2_info)(New DeviceService().GetLeakSensorState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        If leak_sensor.code = "000000" Then
+                            If leak_sensor.data.online = "true" Then status = "Online"
+                            If leak_sensor.data.online = "false" Then status = "Offline"
                             device_name = json_add_device_response.data.name
                             device_id = json_add_device_response.data.deviceID
-                            temperature = CType(plug.data.state.devTemperature, String)
-                            battery = plug.data.state.battery
-                            state = plug.data.state.state
+                            temperature = CType(leak_sensor.data.state.devTemperature, String)
+                            battery = leak_sensor.data.state.battery
+                            state = leak_sensor.data.state.state
                             Dim temptemp As Double = Val(temperature)
                             temperature = CType(((temptemp * 9 / 5) + 32), String)
                         End If
                     Case "SINGLE OUTLET 12",
                          "SINGLE OUTLET 13"
-                        Dim siren As yolink_Siren_info = JsonConvert.DeserializeObject(Of yolink_Siren_info)(New DeviceService().GetDeviceStatus(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim siren As yolink_Siren_info = JsonConvert.DeserializeObject(Of yolink_Siren_info)(New DeviceService().GetSirenState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If siren.code = "000000" Then
                             ' A siren reports status "READY", not "Online". A failed reply leaves
                             ' status "Offline" and sets state "UNREACHABLE".
@@ -175,7 +175,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 10",
                          "SINGLE OUTLET 11"
-                        Dim cosmoke As yolink_CoSmoke_info = JsonConvert.DeserializeObject(Of yolink_CoSmoke_info)(New DeviceService().SetDeviceState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim cosmoke As yolink_CoSmoke_info = JsonConvert.DeserializeObject(Of yolink_CoSmoke_info)(New DeviceService().GetCoSmokeState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If cosmoke.code = "000000" Then
                             ' If no alarm flag below is set, state stays "READY".
                             If cosmoke.data.online Then
@@ -199,7 +199,7 @@ Public Class osm_YoLink
                             state = "UNREACHABLE"
                         End If
                     Case "SINGLE OUTLET 8", "SINGLE OUTLET 9"
-                        Dim thsensor As yolink_THSensor_info = JsonConvert.DeserializeObject(Of yolink_THSensor_info)(New DeviceService().RebootDevice(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim thsensor As yolink_THSensor_info = JsonConvert.DeserializeObject(Of yolink_THSensor_info)(New DeviceService().GetTHSensorState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If thsensor.code = "000000" Then
                             If thsensor.data.online Then status = "Online"
                             If thsensor.data.online = "false" Then status = "Offline"
@@ -228,7 +228,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 6",
                          "SINGLE OUTLET 7"
-                        Dim valve As yolink_Valve_info = JsonConvert.DeserializeObject(Of yolink_Valve_info)(New DeviceService().SetDeviceSchedule(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim valve As yolink_Valve_info = JsonConvert.DeserializeObject(Of yolink_Valve_info)(New DeviceService().GetValveState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If valve.code = "000000" Then
                             ' For a valve, status follows the valve position, not connectivity:
                             ' "open" gives Online and "closed" gives Offline. Any other state
@@ -244,7 +244,7 @@ Public Class osm_YoLink
                     Case "MULTI OUTLET 3",
                          "MULTI OUTLET 4",
                          "MULTI OUTLET 5"
-                        Dim motion As yolink_MotionSensor_info = JsonConvert.DeserializeObject(Of yolink_MotionSensor_info)(New DeviceService().GetDeviceAlerts(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim motion As yolink_MotionSensor_info = JsonConvert.DeserializeObject(Of yolink_MotionSensor_info)(New DeviceService().GetMotionSensorState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If motion.code = "000000" Then
                             If motion.data.online = "true" Then status = "Online"
                             If motion.data.online = "false" Then status = "Offline"
@@ -259,7 +259,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 2",
                          "SINGLE OUTLET 3"
-                        Dim garage_door_controller As yolink_GarageDoor_Info = JsonConvert.DeserializeObject(Of yolink_GarageDoor_Info)(New DeviceService().ClearDeviceAlerts(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim garage_door_controller As yolink_GarageDoor_Info = JsonConvert.DeserializeObject(Of yolink_GarageDoor_Info)(New DeviceService().GetGarageDoorState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If garage_door_controller.code = "000000" Then
                             ' A successful reply is the only signal for the garage door
                             ' controller. A failure sets state "Offline", and battery and
@@ -273,7 +273,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET",
                          "SINGLE OUTLET 1"
-                        Dim garage_door_sensor As yolink_GarageDoorSensor_info = JsonConvert.DeserializeObject(Of yolink_GarageDoorSensor_info)(New DeviceService().GetDeviceLogs(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim garage_door_sensor As yolink_GarageDoorSensor_info = JsonConvert.DeserializeObject(Of yolink_GarageDoorSensor_info)(New DeviceService().GetGarageDoorSensorState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If garage_door_sensor.code = "000000" Then
                             If garage_door_sensor.data.online = "true" Then status = "Online"
                             If garage_door_sensor.data.online = "false" Then status = "Offline"
@@ -285,7 +285,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 4",
                          "SINGLE OUTLET 5"
-                        Dim plug As yolink_Plug_info = JsonConvert.DeserializeObject(Of yolink_Plug_info)(New DeviceService().SetDeviceConfig(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
+                        Dim plug As yolink_Plug_info = JsonConvert.DeserializeObject(Of yolink_Plug_info)(New DeviceService().GetPlugState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token).Content)
                         If plug.code = "000000" Then
                             ' A plug reply carries no online flag, so any successful reply counts
                             ' as Online.
@@ -315,7 +315,7 @@ Public Class osm_YoLink
                 Select Case device_type.ToUpper
                     Case "SINGLE OUTLET 4",
                          "SINGLE OUTLET 5"
-                        Dim response = New DeviceService().SendDeviceCommand(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
+                        Dim response = New DeviceService().SetPlugState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
                         ' This blocks the calling thread for one second before the reply is
                         ' parsed. On a form's UI thread the window stops responding for that time.
                         Threading.Thread.Sleep(1000)
@@ -327,7 +327,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 12",
                         "SINGLE OUTLET 13"
-                        Dim response = New DeviceService().SendDeviceRequest(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
+                        Dim response = New DeviceService().SetSirenState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
                         Dim siren As yolink_Siren_info = JsonConvert.DeserializeObject(Of yolink_Siren_info)(response.Content)
                         If siren.code = "000000" Then
                             status = "Online"
@@ -336,7 +336,7 @@ Public Class osm_YoLink
                         End If
                     Case "SINGLE OUTLET 6",
                          "SINGLE OUTLET 7"
-                        Dim response = New DeviceService().SendDeviceAction(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
+                        Dim response = New DeviceService().SetValveState(sn, json_add_device_response.data.deviceID, json_add_device_response.data.token, cmd)
                         ' This blocks the calling thread for five seconds, which is longer than
                         ' the plug branch.
                         Threading.Thread.Sleep(5000)
