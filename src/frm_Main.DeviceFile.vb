@@ -13,7 +13,7 @@ Partial Public Class frm_Main
         Dim field_50, field_51, field_52, field_53, field_54, field_55, field_56, field_57, field_58, field_59, field_60, field_61 As String
         Dim encrypted_string As String
         Dim sum_devices_loaded As Integer = 0
-        Dim down_byte_x As Integer = 0
+        Dim bytes_processed As Integer = 0
         Dim node_finger As String = frm_Data.o_finger.Item(1, 0).Value
         ' Up to five load attempts, 500 ms apart. A pass that finishes without an exception leaves
         ' the loop through Exit For. Each attempt starts from an empty grid and drop-down.
@@ -65,7 +65,7 @@ Partial Public Class frm_Main
                         osm_general1.add_node_list_record(device_name, field_02, field_03, device_class, field_05, serial_number, field_07, field_08, field_09, field_10, "", "", field_13, field_14, field_15, field_16, field_17, field_18, field_19, field_20, field_21, field_22, field_23, field_24, field_25, field_26, field_27, field_28, field_29, field_30, field_31, "", encrypted_string, field_34, field_35, field_36, field_37, field_38, field_39, field_40, field_41, field_42, field_43, field_44, field_45, field_46, field_47, mfg_make, mfg_model, field_50, field_51, field_52, field_53, field_54, field_55, field_56, field_57, field_58, field_59, field_60, field_61)
                         o_device_name.Items.Add(device_name)
                         sum_devices_loaded = sum_devices_loaded + 1
-                        down_byte_x = down_byte_x + xmlNode.OuterXml.Length
+                        bytes_processed = bytes_processed + xmlNode.OuterXml.Length
                     End If
                 Next xmlNode
                 Exit For
@@ -77,7 +77,7 @@ Partial Public Class frm_Main
             End Try
         Next retry
         log("", "Devices Loaded: " & sum_devices_loaded)
-        log("", "bytes processes: " & down_byte_x)
+        log("", "bytes processes: " & bytes_processed)
 
     End Sub
 

@@ -7,74 +7,74 @@ Partial Public Class osm_general1
     Public Shared Sub save_configuration_xml(pth As String)
         Dim file_name As String = "saved_configuration.xml"
         If LOG_LEVEL = "TRACE" Then log("", "save_configuration_xml")
-        Dim z1 As System.Xml.XmlTextWriter = Nothing
+        Dim writer As System.Xml.XmlTextWriter = Nothing
         Try
             ' Passing Nothing as the encoding makes the writer emit UTF-8.
-            z1 = New System.Xml.XmlTextWriter(pth & "\" & file_name, Nothing)
-            z1.Indentation = 2
-            z1.Formatting = System.Xml.Formatting.Indented
-            z1.WriteStartDocument()
-            z1.WriteStartElement("configuration")
-            z1.WriteStartAttribute("version")
-            z1.WriteString(XML_VERSION)
-            z1.WriteEndAttribute()
+            writer = New System.Xml.XmlTextWriter(pth & "\" & file_name, Nothing)
+            writer.Indentation = 2
+            writer.Formatting = System.Xml.Formatting.Indented
+            writer.WriteStartDocument()
+            writer.WriteStartElement("configuration")
+            writer.WriteStartAttribute("version")
+            writer.WriteString(XML_VERSION)
+            writer.WriteEndAttribute()
 
-            z1.WriteStartElement("user_config")
+            writer.WriteStartElement("user_config")
 
             ' The element names below are the stored format, so renaming one changes what the file
             ' holds. Only the rows listed are written. Rows 2, 8 to 10, 12, 13, 24 and 26 are left
             ' out.
-            z1.WriteElementString("changed", frm_Data.o_user_config(0, 0).Value)
+            writer.WriteElementString("changed", frm_Data.o_user_config(0, 0).Value)
             ' Every encrypted field uses the same pass phrase, salt, hash, iteration count, init
             ' vector and key size. Changing any of these leaves values written earlier unreadable.
             Dim crypto_value As String = frm_Data.o_user_config(1, 0).Value
             '--- pw 
-            z1.WriteElementString("a09", RijndaelSimple.Encrypt(frm_Data.o_user_config(1, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("use_gps", frm_Data.o_user_config(3, 0).Value)
+            writer.WriteElementString("a09", RijndaelSimple.Encrypt(frm_Data.o_user_config(1, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("use_gps", frm_Data.o_user_config(3, 0).Value)
             If frm_Data.o_user_config(3, 0).Value.Trim = "TRACE" Then log("", "not using gps")
-            z1.WriteElementString("com_port", RijndaelSimple.Encrypt(frm_Data.o_user_config(4, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("use_load_bitmap", frm_Data.o_user_config(5, 0).Value)
-            z1.WriteElementString("split_bitmap_drive_letter", RijndaelSimple.Encrypt(frm_Data.o_user_config(6, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("bitmap_name", RijndaelSimple.Encrypt(frm_Data.o_user_config(7, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("unit_type", frm_Data.o_user_config(11, 0).Value)
-            z1.WriteElementString("splitting_method", RijndaelSimple.Encrypt(frm_Data.o_user_config(14, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("post_processing_method", frm_Data.o_user_config(15, 0).Value)
-            z1.WriteElementString("esp_type", frm_Data.o_user_config(16, 0).Value)
+            writer.WriteElementString("com_port", RijndaelSimple.Encrypt(frm_Data.o_user_config(4, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("use_load_bitmap", frm_Data.o_user_config(5, 0).Value)
+            writer.WriteElementString("split_bitmap_drive_letter", RijndaelSimple.Encrypt(frm_Data.o_user_config(6, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("bitmap_name", RijndaelSimple.Encrypt(frm_Data.o_user_config(7, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("unit_type", frm_Data.o_user_config(11, 0).Value)
+            writer.WriteElementString("splitting_method", RijndaelSimple.Encrypt(frm_Data.o_user_config(14, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("post_processing_method", frm_Data.o_user_config(15, 0).Value)
+            writer.WriteElementString("esp_type", frm_Data.o_user_config(16, 0).Value)
             Dim saveso3 As String = frm_Data.o_user_config(17, 0).Value
-            z1.WriteElementString("wifi_mode", frm_Data.o_user_config(17, 0).Value)
-            z1.WriteElementString("access_point_mode", frm_Data.o_user_config(18, 0).Value)
-            z1.WriteElementString("access_point_infrastructure", frm_Data.o_user_config(19, 0).Value)
-            z1.WriteElementString("allow_innbf87o_user_config", frm_Data.o_user_config(20, 0).Value)
-            z1.WriteElementString("encrypt_network", frm_Data.o_user_config(21, 0).Value)
-            z1.WriteElementString("ESP_SLAVE_grbl_post_processing", frm_Data.o_user_config(22, 0).Value) ' ESP_SLAVE_grbl_post_processing
-            z1.WriteElementString("special_reset", frm_Data.o_user_config(23, 0).Value)
-            z1.WriteElementString("external_split", frm_Data.o_user_config(25, 0).Value)
-            z1.WriteElementString("thc_connection", frm_Data.o_user_config(27, 0).Value)
-            z1.WriteElementString("lifter_direction", frm_Data.o_user_config(28, 0).Value)
-            z1.WriteElementString("xy_axis_speed", frm_Data.o_user_config(29, 0).Value)
-            z1.WriteElementString("z_axis_speed", frm_Data.o_user_config(30, 0).Value)
+            writer.WriteElementString("wifi_mode", frm_Data.o_user_config(17, 0).Value)
+            writer.WriteElementString("access_point_mode", frm_Data.o_user_config(18, 0).Value)
+            writer.WriteElementString("access_point_infrastructure", frm_Data.o_user_config(19, 0).Value)
+            writer.WriteElementString("allow_innbf87o_user_config", frm_Data.o_user_config(20, 0).Value)
+            writer.WriteElementString("encrypt_network", frm_Data.o_user_config(21, 0).Value)
+            writer.WriteElementString("ESP_SLAVE_grbl_post_processing", frm_Data.o_user_config(22, 0).Value) ' ESP_SLAVE_grbl_post_processing
+            writer.WriteElementString("special_reset", frm_Data.o_user_config(23, 0).Value)
+            writer.WriteElementString("external_split", frm_Data.o_user_config(25, 0).Value)
+            writer.WriteElementString("thc_connection", frm_Data.o_user_config(27, 0).Value)
+            writer.WriteElementString("lifter_direction", frm_Data.o_user_config(28, 0).Value)
+            writer.WriteElementString("xy_axis_speed", frm_Data.o_user_config(29, 0).Value)
+            writer.WriteElementString("z_axis_speed", frm_Data.o_user_config(30, 0).Value)
 
             Dim save_so31 As String = frm_Data.o_user_config(31, 0).Value
-            z1.WriteElementString("config_start_up_file", RijndaelSimple.Encrypt(frm_Data.o_user_config(31, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("com_startup_script", RijndaelSimple.Encrypt(frm_Data.o_user_config(32, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("com_shutdown_script", RijndaelSimple.Encrypt(frm_Data.o_user_config(33, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("esp_slave_grbl_start_nologo", RijndaelSimple.Encrypt(frm_Data.o_user_config(34, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("esp_slave_grbl_start_version", RijndaelSimple.Encrypt(frm_Data.o_user_config(35, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("config_start_up_file", RijndaelSimple.Encrypt(frm_Data.o_user_config(31, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("com_startup_script", RijndaelSimple.Encrypt(frm_Data.o_user_config(32, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("com_shutdown_script", RijndaelSimple.Encrypt(frm_Data.o_user_config(33, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("esp_slave_grbl_start_nologo", RijndaelSimple.Encrypt(frm_Data.o_user_config(34, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("esp_slave_grbl_start_version", RijndaelSimple.Encrypt(frm_Data.o_user_config(35, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
 
-            z1.WriteElementString("gcode_max_line_buffer_size", RijndaelSimple.Encrypt(frm_Data.o_user_config(36, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("com_receive_timeout", RijndaelSimple.Encrypt(frm_Data.o_user_config(37, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("routing_channel", frm_Data.o_user_config(38, 0).Value)
-            z1.WriteElementString("jog_cancel_pause", RijndaelSimple.Encrypt(frm_Data.o_user_config(39, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
-            z1.WriteElementString("auto_lift_feedback", RijndaelSimple.Encrypt(frm_Data.o_user_config(40, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("gcode_max_line_buffer_size", RijndaelSimple.Encrypt(frm_Data.o_user_config(36, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("com_receive_timeout", RijndaelSimple.Encrypt(frm_Data.o_user_config(37, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("routing_channel", frm_Data.o_user_config(38, 0).Value)
+            writer.WriteElementString("jog_cancel_pause", RijndaelSimple.Encrypt(frm_Data.o_user_config(39, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
+            writer.WriteElementString("auto_lift_feedback", RijndaelSimple.Encrypt(frm_Data.o_user_config(40, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
             ' This closes user_config. The next call closes configuration.
-            z1.WriteEndElement()
+            writer.WriteEndElement()
 
-            z1.WriteEndElement()
-            z1.WriteEndDocument()
-            z1.Close()
+            writer.WriteEndElement()
+            writer.WriteEndDocument()
+            writer.Close()
         Catch ex As Exception
             ' A failed write still closes the file, so it is not left open.
-            If z1 IsNot Nothing Then z1.Close()
+            If writer IsNot Nothing Then writer.Close()
             log("", "unable to write configuration file")
             Thread.Sleep(500)
         End Try
@@ -91,25 +91,25 @@ Partial Public Class osm_general1
         Dim retval As Integer
         Try
             retval = 0
-            Dim dirname As String = APPLICATION_XML_FILE_PATH & "\" & fle
+            Dim live_file As String = APPLICATION_XML_FILE_PATH & "\" & fle
 
             ' The backup sits in the same folder with a "lastgood." prefix. For example, fle
             ' "a.xml" gives "lastgood.a.xml".
-            Dim lggod As String = APPLICATION_XML_FILE_PATH & "\" & "lastgood."
-            lggod = lggod & fle
+            Dim last_good_file As String = APPLICATION_XML_FILE_PATH & "\" & "lastgood."
+            last_good_file = last_good_file & fle
 
             Select Case cmd
                 Case "save_last_good"
                     ' Dir returns "" when the file does not exist, and then nothing is copied.
                     ' FileCopy overwrites a target that already exists.
-                    If Dir(dirname) <> "" Then
-                        FileCopy(dirname, lggod)
+                    If Dir(live_file) <> "" Then
+                        FileCopy(live_file, last_good_file)
                         retval = -1
                     End If
 
                 Case "restore_last_good"
-                    If Dir(lggod) <> "" Then
-                        FileCopy(lggod, dirname)
+                    If Dir(last_good_file) <> "" Then
+                        FileCopy(last_good_file, live_file)
                         retval = -1
                     End If
 
