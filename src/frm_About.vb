@@ -7,8 +7,8 @@ Public NotInheritable Class frm_About
     Private Sub MyDialogBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Centres the dialog on the primary monitor, rather than on the parent or on the monitor
         ' the app is using.
-        Me.Left = (SystemInformation.PrimaryMonitorSize.Width.ToString / 2) - Me.Width / 2
-        Me.Top = (SystemInformation.PrimaryMonitorSize.Height.ToString / 2) - Me.Height / 2
+        Me.Left = (SystemInformation.PrimaryMonitorSize.Width / 2) - Me.Width / 2
+        Me.Top = (SystemInformation.PrimaryMonitorSize.Height / 2) - Me.Height / 2
 
         Me.l_version.Text = String.Format("Version {0}", My.Application.Info.Version.ToString)
     End Sub
@@ -35,6 +35,6 @@ Public NotInheritable Class frm_About
     Private Sub Label3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label3.Click
         ' Under .NET Framework, Process.Start opens a URL in the default browser because shell
         ' execution is on by default.
-        Dim EnterRoom As Process = Process.Start("https://app.yolink.com/")
+        Process.Start("https://app.yolink.com/")
     End Sub
 End Class

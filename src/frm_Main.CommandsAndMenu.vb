@@ -72,9 +72,6 @@ Partial Public Class frm_Main
         End If
     End Sub
     Private Sub ExecuteCommand()
-        Dim TEMP_ARRAY(10) As String
-        Dim SPARE_ARRAY(9) As String
-
         Dim PASSBACK_DATA As String
         Dim STATUS_MESSAGE As String
         Dim DEVICE_EVENT_DATE_TIME As String
@@ -173,7 +170,7 @@ Partial Public Class frm_Main
         Me.o_command_line.Text = ""
         Me.o_device_status.Text = ""
 
-        Dim LIST_NODE_NAME As Object = FindDevice(Me.o_device_name.Text)
+        FindDevice(Me.o_device_name.Text)
 
         LoadDeviceCommands()
 
@@ -236,10 +233,10 @@ Partial Public Class frm_Main
                         End If
 
                         If GET_ROW_ITEM_STATUS = -1 Then
-                            Dim itm As Integer = Me.o_command.Items.Add(TEMP_ARRAY(0))
+                            Me.o_command.Items.Add(TEMP_ARRAY(0))
                             ' GetSelectedCommand returns the value from the first "name+value"
                             ' entry that matches.
-                            Dim itm1 As Integer = Me.o_command_list.Items.Add(TEMP_ARRAY(0) + "+" + TEMP_ARRAY(1))
+                            Me.o_command_list.Items.Add(TEMP_ARRAY(0) + "+" + TEMP_ARRAY(1))
                         End If
                     End If
                 End If
@@ -268,14 +265,14 @@ Partial Public Class frm_Main
             menuItem5.Text = "Check for the latest Release"
             menuItem6.Text = "Help"
             mnuFile.MenuItems.Add(menuItem1)
-            Dim NewItem1 As Integer = mnuHelp.MenuItems.Add(menuItem2)
-            Dim NewItem2 As Integer = mnuHelp.MenuItems.Add(menuItem3)
-            Dim NewItem3 As Integer = mnuHelp.MenuItems.Add(menuItem4)
-            Dim NewItem4 As Integer = mnuHelp.MenuItems.Add(menuItem5)
-            Dim NewItem5 As Integer = mnuHelp.MenuItems.Add(menuItem6)
+            mnuHelp.MenuItems.Add(menuItem2)
+            mnuHelp.MenuItems.Add(menuItem3)
+            mnuHelp.MenuItems.Add(menuItem4)
+            mnuHelp.MenuItems.Add(menuItem5)
+            mnuHelp.MenuItems.Add(menuItem6)
 
-            Dim iMenuItem As Integer = mainMenu1.MenuItems.Add(mnuFile)
-            Dim iMenuItem0 As Integer = mainMenu1.MenuItems.Add(mnuHelp)
+            mainMenu1.MenuItems.Add(mnuFile)
+            mainMenu1.MenuItems.Add(mnuHelp)
             AddHandler menuItem1.Click, AddressOf Me.OnExitClick
             AddHandler menuItem2.Click, AddressOf Me.OnShowLicenseClick
             AddHandler menuItem3.Click, AddressOf Me.OnOnlineBlogClick
@@ -303,26 +300,25 @@ Partial Public Class frm_Main
         Dim FILE_NAME As String = System.Windows.Forms.Application.StartupPath + "\User-Guide.pdf"
 
         Try
-            Dim processQD As System.Diagnostics.Process = New System.Diagnostics.Process()
+            Dim pdf_viewer As System.Diagnostics.Process = New System.Diagnostics.Process()
             ' Opening a PDF this way relies on the shell file association. A missing file or
             ' viewer only raises an exception that is swallowed.
-            processQD.StartInfo.FileName = FILE_NAME
-            processQD.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            Dim Success As Boolean = processQD.Start()
+            pdf_viewer.StartInfo.FileName = FILE_NAME
+            pdf_viewer.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            pdf_viewer.Start()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub OnAboutClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Dim ResultValue As System.Windows.Forms.DialogResult = frm_About.ShowDialog()
+            frm_About.ShowDialog()
         Catch ex As Exception
         End Try
 
     End Sub
     Private Sub OnOnlineBlogClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Dim FILE_NAME As String = "https://prinofen-yolink.blogspot.com"
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(FILE_NAME)
+            System.Diagnostics.Process.Start("https://prinofen-yolink.blogspot.com")
 
 
         Catch ex As Exception
@@ -330,15 +326,14 @@ Partial Public Class frm_Main
     End Sub
     Private Sub OnLatestReleaseClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Dim FILE_NAME As String = "https://prinofen-yolink.blogspot.com/search/label/Latest%20Releases"
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(FILE_NAME)
+            System.Diagnostics.Process.Start("https://prinofen-yolink.blogspot.com/search/label/Latest%20Releases")
 
         Catch ex As Exception
         End Try
     End Sub
     Private Sub OnShowLicenseClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Dim ResultValue As System.Windows.Forms.DialogResult = frm_License.ShowDialog()
+            frm_License.ShowDialog()
         Catch ex As Exception
         End Try
     End Sub

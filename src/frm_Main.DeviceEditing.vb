@@ -2,23 +2,14 @@ Partial Public Class frm_Main
     Inherits System.Windows.Forms.Form
 
     Private Sub TestCommandClick(sender As Object, e As EventArgs) Handles b_test_command.Click
-        Dim data_received() As String
-
-        Dim data_transmitted(9) As String
-        Dim data_response(2) As String
-
-
-        Dim pass_count As Integer
-
         Dim l_license_expiration_date As Date
         Dim l_license_days As Integer
-        Dim l_reply As MsgBoxResult
         Dim l_selected_command As String
 
         Cursor = Cursors.WaitCursor
 
         If o_command_line.Text = "" Then
-            l_reply = MsgBox("Command Line is blank", vbCritical + vbOKOnly, "Define Command")
+            MsgBox("Command Line is blank", vbCritical + vbOKOnly, "Define Command")
         Else
             If LICENSE_EXPIRATION_DATE <> "" Then
                 ' The stored string is converted to a Date using the current culture's date
@@ -78,7 +69,6 @@ Partial Public Class frm_Main
     End Sub
     Private Sub UpdateCommandSelection(sender As Object, e As EventArgs) Handles o_class.SelectedIndexChanged
         Dim i As Integer
-        Dim l_node_mode As String
 
         ' Only when CLI_SW is 0 are command fields cleared and Save marked as changed. Otherwise
         ' the current values are kept.
@@ -98,7 +88,6 @@ Partial Public Class frm_Main
                 If frm_Data.o_node_commands(2, i).Value = o_mfg_make.Text Then
                     If frm_Data.o_node_commands(3, i).Value = o_mfg_model.Text Then
                         If frm_Data.o_node_commands(4, i).Value = o_class.Text Then
-                            l_node_mode = frm_Data.o_node_commands(5, i).Value
                             NODE_MODE = frm_Data.o_node_commands(5, i).Value
                             Exit For
                         End If
@@ -259,8 +248,7 @@ Partial Public Class frm_Main
             b_save_device.BackColor = button_background_normal
 
         Else
-            Dim l_reply As MsgBoxResult
-            l_reply = MsgBox("Select a device before saving.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Save Device")
+            MsgBox("Select a device before saving.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Save Device")
         End If
 
     End Sub
@@ -365,9 +353,6 @@ Partial Public Class frm_Main
                 End If
             Next
 
-            Dim l_rows As Integer
-            l_rows = frm_Data.o_node_list.Rows.Count
-
             ' Still 0 only when no row matched, so this device name is new to the list.
             If l_add_new_record = 0 Then
                 Dim l_record() As String
@@ -438,8 +423,7 @@ Partial Public Class frm_Main
                              record_other_data}
 
 
-                Dim l_count As Integer
-                l_count = frm_Data.o_node_list.Rows.Add(l_record)
+                frm_Data.o_node_list.Rows.Add(l_record)
 
                 ' New names are added to the drop-down only here, so the list and the grid gain
                 ' entries together.
@@ -447,8 +431,6 @@ Partial Public Class frm_Main
 
 
             End If
-            Dim l_count1 As Integer
-            l_count1 = frm_Data.o_node_list.Rows.Count
 
 
         Catch ex As Exception

@@ -42,19 +42,19 @@ Partial Public Class frm_Main
                         ' the same parameters save_device_xml uses to encrypt it.
                         For child_nodes = 0 To xmlNode.ChildNodes.Count - 1
                             Application.DoEvents()
-                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "A_device_name" Then ' AKA device name  provided by yolink
+                            If xmlNode.ChildNodes.Item(child_nodes).Name = "A_device_name" Then ' AKA device name  provided by yolink
                                 device_name = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
-                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "I_serial_number" Then 'class
+                            If xmlNode.ChildNodes.Item(child_nodes).Name = "I_serial_number" Then 'class
                                 device_class = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
-                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "D_class" Then
+                            If xmlNode.ChildNodes.Item(child_nodes).Name = "D_class" Then
                                 serial_number = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
-                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "G_command" Then
+                            If xmlNode.ChildNodes.Item(child_nodes).Name = "G_command" Then
                                 mfg_make = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
-                            If xmlNode.ChildNodes.Item(child_nodes).Name.ToString = "H_full_line_command" Then
+                            If xmlNode.ChildNodes.Item(child_nodes).Name = "H_full_line_command" Then
                                 mfg_model = RijndaelSimple.Decrypt(xmlNode.ChildNodes.Item(child_nodes).InnerText, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                             End If
                         Next
@@ -83,8 +83,6 @@ Partial Public Class frm_Main
 
     Sub save_device_xml()
         Try
-            Dim sum As String = frm_Data.o_node_list.Rows.Count
-
             ' With no row at all, not even the grid's empty new row, the file is never opened.
             If frm_Data.o_node_list.Rows.Count < 1 Then GoTo up_02
             Try
@@ -103,7 +101,6 @@ Partial Public Class frm_Main
                 writer.WriteEndAttribute()
 
 
-                Dim iy As String = ""
                 Try
                     For i As Integer = 0 To frm_Data.o_node_list.Rows.Count - 1 ' 003
                         ' Rows with an empty name in column 0 are never written.
@@ -115,7 +112,6 @@ Partial Public Class frm_Main
                                 ' A failure in one row is logged and the loop moves on to the next
                                 ' row.
                                 Try
-                                    iy = iy & frm_Data.o_node_list.Item(0, i).Value & vbTab & frm_Data.o_node_list.Item(10, i).Value & vbTab & ""
                                     ' Elements go out in the order G, H, A, I, D. read_device_xml
                                     ' matches children by name, so the order is free.
                                     writer.WriteStartElement("DEVICE")

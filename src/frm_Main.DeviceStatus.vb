@@ -57,8 +57,6 @@ Partial Public Class frm_Main
 
         Dim temp_status_file As String
 
-        Dim this_command As String
-
         ' Only -1 counts as licensed. Any other value ends in the error message below, and no
         ' device is queried.
         If LICENSE_STATUS = -1 Then
@@ -69,7 +67,7 @@ Partial Public Class frm_Main
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
                     ' Only o_class.Text is upper-cased here. A class case matches only when its
                     ' table string is already in upper case.
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(36258)
                             ' Only this class upper-cases the status from the call; the others
                             ' keep its casing.
@@ -101,7 +99,7 @@ Partial Public Class frm_Main
 
                 Case StringTable.GetString(36395).ToUpper
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(36442)
                             ' Keeps the raw status from the call for this class.
                             status = status
@@ -122,7 +120,7 @@ Partial Public Class frm_Main
 
                 Case StringTable.GetString(36451).ToUpper
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(36502)
                             status = status
                         Case StringTable.GetString(36277)
@@ -144,7 +142,7 @@ Partial Public Class frm_Main
 
                 Case StringTable.GetString(36511).ToUpper
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(31162)
                             status = status
                         Case StringTable.GetString(36300)
@@ -164,7 +162,7 @@ Partial Public Class frm_Main
 
                 Case StringTable.GetString(36546).ToUpper
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(31091)
                             status = status
                         Case StringTable.GetString(36300)
@@ -185,7 +183,7 @@ Partial Public Class frm_Main
                 ' Both models share one handling.
                 Case StringTable.GetString(36599).ToUpper, StringTable.GetString(36650).ToUpper
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(36703)
                             status = status
                         Case StringTable.GetString(36300)
@@ -205,7 +203,7 @@ Partial Public Class frm_Main
 
                 Case StringTable.GetString(36716).ToUpper
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(36777)
                             status = status
                         Case StringTable.GetString(36300)
@@ -229,7 +227,7 @@ Partial Public Class frm_Main
 
                 Case StringTable.GetString(35044).ToUpper
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(30943)
                             status = status
                         Case StringTable.GetString(36300)
@@ -254,7 +252,7 @@ Partial Public Class frm_Main
 
                 Case StringTable.GetString(36794).ToUpper
                     yolink_get_device_status(serial_number, o_mfg_model_selected.Text, result_1, result_2, result_3, result_4, result_5, result_6, status)
-                    Select Case o_class.Text.ToString.ToUpper
+                    Select Case o_class.Text.ToUpper
                         Case StringTable.GetString(36277)
                             status = result_5
                         ' result_6 is read only for this model and class.
@@ -287,8 +285,6 @@ Partial Public Class frm_Main
             ' previous refresh.
             For cmd = 0 To frm_Data.o_node_commands.Rows.Count - 1
                 If frm_Data.o_node_commands(0, cmd).Value <> "" Then
-                    this_command = frm_Data.o_node_commands(2, cmd).Value & "_" & frm_Data.o_node_commands(3, cmd).Value
-
                     If frm_Data.o_node_commands(2, cmd).Value = o_mfg_make.Text Then
                         If frm_Data.o_node_commands(3, cmd).Value = o_mfg_model.Text Then
                             If frm_Data.o_node_commands(4, cmd).Value = o_class.Text Then

@@ -237,7 +237,7 @@ Partial Public Class frm_Main
                 Case LICENSE_STATUS = True
                     ' The clipboard is written only while LICENSE_STATUS is True.
                     Clipboard.SetText(o_command_line.Text)
-                    Dim response = MsgBox("The batch command has been copied to your clipboard." &
+                    MsgBox("The batch command has been copied to your clipboard." &
                         "" & vbNewLine &
                         "" & vbNewLine &
                         "You really should paste into notepad and save as a .BAT file. Using the batch file for future execution instead of pasting into command prompt will save you time.", MsgBoxStyle.Information, "SSM")
@@ -245,7 +245,7 @@ Partial Public Class frm_Main
                     MsgBox("You need to create an account first/validate your account information.  Go back to the SSM Settings page and save your account detail(s)/account search.", MsgBoxStyle.Information, "SSM")
             End Select
         Else
-            Dim response = MsgBox("No command line created.", MsgBoxStyle.Information, "SSM")
+            MsgBox("No command line created.", MsgBoxStyle.Information, "SSM")
         End If
     End Sub
 
@@ -274,8 +274,7 @@ Partial Public Class frm_Main
             If frm_Data.o_node_commands.Item(0, i).Value <> "" Then
                 If frm_Data.o_node_commands.Item(2, i).Value = o_mfg_make.Text Then
                     If frm_Data.o_node_commands.Item(3, i).Value = o_mfg_model.Text Then
-                        Dim processing As String = (frm_Data.o_node_commands.Item(4, i).Value & " " & frm_Data.o_node_commands.Item(18, i).Value)
-                        Dim zv = o_class.Items.Add(frm_Data.o_node_commands.Item(4, i).Value)
+                        o_class.Items.Add(frm_Data.o_node_commands.Item(4, i).Value)
                         ' When several rows match, the last one sets the selected model.
                         o_mfg_model_selected.Text = frm_Data.o_node_commands.Item(1, i).Value
                     End If

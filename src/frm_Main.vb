@@ -33,7 +33,7 @@ Partial Public Class frm_Main
     End Sub
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
-        Dim args(99) As String, temp As String, array(9) As String
+        Dim args() As String
         Me.Visible = False
         Me.Text = PRODUCT_NAME & " - " & My.Application.Info.Version.ToString
         APPLICATION_XML_FILE_PATH = Application.StartupPath

@@ -129,8 +129,7 @@ Public Class osm_YoLink
                             temperature = CType(vibration_sensor.data.state.devTemperature, String)
                             ' Val returns 0 for text it cannot parse, so a missing reading is
                             ' reported as 32.
-                            Dim temptemp As Double = Val(temperature)
-                            temperature = CType(((temptemp * 9 / 5) + 32), String)
+                            temperature = CType(((Val(temperature) * 9 / 5) + 32), String)
                             state = vibration_sensor.data.state.state
                         End If
                     Case "SINGLE OUTLET 16",
@@ -153,11 +152,10 @@ Public Class osm_YoLink
                             If leak_sensor.data.online = "false" Then status = "Offline"
                             device_name = json_add_device_response.data.name
                             device_id = json_add_device_response.data.deviceID
-                            temperature = CType(leak_sensor.data.state.devTemperature, String)
+                            temperature = leak_sensor.data.state.devTemperature
                             battery = leak_sensor.data.state.battery
                             state = leak_sensor.data.state.state
-                            Dim temptemp As Double = Val(temperature)
-                            temperature = CType(((temptemp * 9 / 5) + 32), String)
+                            temperature = CType(((Val(temperature) * 9 / 5) + 32), String)
                         End If
                     Case "SINGLE OUTLET 12",
                          "SINGLE OUTLET 13"
@@ -215,11 +213,9 @@ Public Class osm_YoLink
                             ' received.
                             Select Case mode
                                 Case "fh"
-                                    Dim tempt As Double = Val(temperature)
-                                    temperature = CType((tempt * 9 / 5) + 32, String)
+                                    temperature = CType((Val(temperature) * 9 / 5) + 32, String)
                                 Case "fh"
-                                    Dim tempt As Double = Val(temperature)
-                                    temperature = CType((tempt - 32) * 5 / 9, String)
+                                    temperature = CType((Val(temperature) - 32) * 5 / 9, String)
                             End Select
                         Else
                             ' A failed reply keeps status "Offline" and leaves the other outputs

@@ -274,7 +274,7 @@ Partial Public Class osm_general1
                 If Not frm_Data.o_category_list.Item(0, i).Value = "" Then
                     ' The stored name and the category argument are both upper-cased and trimmed
                     ' before comparing. A Nothing category throws, and nothing is added.
-                    Select Case CStr(frm_Data.o_category_list.Item(0, i).Value).ToString.ToUpper.Trim
+                    Select Case CStr(frm_Data.o_category_list.Item(0, i).Value).ToUpper.Trim
                         Case category.ToString.ToUpper.Trim
                             category_found = -1
                             Exit For

@@ -27,7 +27,6 @@ Partial Public Class osm_general1
             writer.WriteElementString("changed", frm_Data.o_user_config(0, 0).Value)
             ' Every encrypted field uses the same pass phrase, salt, hash, iteration count, init
             ' vector and key size. Changing any of these leaves values written earlier unreadable.
-            Dim crypto_value As String = frm_Data.o_user_config(1, 0).Value
             '--- pw 
             writer.WriteElementString("a09", RijndaelSimple.Encrypt(frm_Data.o_user_config(1, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
             writer.WriteElementString("use_gps", frm_Data.o_user_config(3, 0).Value)
@@ -40,7 +39,6 @@ Partial Public Class osm_general1
             writer.WriteElementString("splitting_method", RijndaelSimple.Encrypt(frm_Data.o_user_config(14, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
             writer.WriteElementString("post_processing_method", frm_Data.o_user_config(15, 0).Value)
             writer.WriteElementString("esp_type", frm_Data.o_user_config(16, 0).Value)
-            Dim saveso3 As String = frm_Data.o_user_config(17, 0).Value
             writer.WriteElementString("wifi_mode", frm_Data.o_user_config(17, 0).Value)
             writer.WriteElementString("access_point_mode", frm_Data.o_user_config(18, 0).Value)
             writer.WriteElementString("access_point_infrastructure", frm_Data.o_user_config(19, 0).Value)
@@ -54,7 +52,6 @@ Partial Public Class osm_general1
             writer.WriteElementString("xy_axis_speed", frm_Data.o_user_config(29, 0).Value)
             writer.WriteElementString("z_axis_speed", frm_Data.o_user_config(30, 0).Value)
 
-            Dim save_so31 As String = frm_Data.o_user_config(31, 0).Value
             writer.WriteElementString("config_start_up_file", RijndaelSimple.Encrypt(frm_Data.o_user_config(31, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
             writer.WriteElementString("com_startup_script", RijndaelSimple.Encrypt(frm_Data.o_user_config(32, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))
             writer.WriteElementString("com_shutdown_script", RijndaelSimple.Encrypt(frm_Data.o_user_config(33, 0).Value, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize))

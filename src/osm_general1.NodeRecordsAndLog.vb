@@ -9,13 +9,10 @@ Imports System.Management
 Partial Public Class osm_general1
 
     Public Shared Sub add_node_list_record(ByVal device_name, ByVal node_name, ByVal node_location, ByVal command_class, ByVal node_reference_id, ByVal node_id, ByVal node_type_string, ByVal node_status_value, ByVal node_status_text, ByVal device_is_hidden, ByVal placeholder1, ByVal placeholder2, ByVal node_relationship, ByVal node_system_subcategory, ByVal last_change_date, ByVal last_scan_date, ByVal previous_status_value, ByVal prefix_string, ByVal postfix_string, ByVal device_mfg_name, ByVal device_mfg_id, ByVal device_mfg_product_type, ByVal device_mfg_product_id, ByVal node_customer_category, ByVal node_allow_remote_control, ByVal device_image_filename, ByVal category_image_filename, ByVal node_system_category, ByVal userid, ByVal password, ByVal zwave_interview_status, ByVal dashboard_value_display, ByVal web_url, ByVal placeholder3, ByVal node_active_alert, ByVal index_string, ByVal cloud_update_flag, ByVal offline_flag, ByVal send_alert, ByVal pending_command, ByVal default_value, ByVal command_set_parameter_1, ByVal command_set_parameter_2, ByVal command_set_parameter_3, ByVal command_set_parameter_4, ByVal command_set_parameter_5, ByVal access_token, ByVal mfg_make, ByVal mfg_model, ByVal unique_id, ByVal category_enabled, ByVal device_enabled, ByVal motion_sensitivity, ByVal instance_id, ByVal scan_delay, ByVal pre_search_value, ByVal post_search_value, ByVal number_value, ByVal system_type, ByVal record_status_data, ByVal record_other_data)
-        Dim M_RECORD_POINTER As Integer
-
         Dim o_new_record_data(60) As String
 
         Try
 
-            M_RECORD_POINTER = frm_Data.o_node_list.Rows.Count
             o_new_record_data(0) = device_name
             o_new_record_data(1) = node_name
             o_new_record_data(2) = node_location
@@ -78,9 +75,7 @@ Partial Public Class osm_general1
             o_new_record_data(59) = record_status_data
             o_new_record_data(60) = record_other_data
 
-            M_RECORD_POINTER = frm_Data.o_node_list.Rows.Add(o_new_record_data)
-
-            M_RECORD_POINTER = frm_Data.o_node_list.Rows.Count
+            frm_Data.o_node_list.Rows.Add(o_new_record_data)
         Catch ex As Exception
             log("", ApiClient.StringTable.GetString(22047) + ex.ToString)
         End Try

@@ -109,7 +109,6 @@ Partial Public Class osm_general1
                                 intValue = -1
 
                                 For j = 0 To parentNode.ChildNodes.Item(i).ChildNodes.Count - 1
-                                    Dim test_me = parentNode.ChildNodes.Item(i).Name.ToString
 
                                     ' Rule-level fields are read only when the child is named
                                     ' base_objects. Event and condition elements are handled below
@@ -167,7 +166,6 @@ Partial Public Class osm_general1
                                             myValue13 = parentNode.ChildNodes.Item(i).ChildNodes.Item(j).InnerText
                                         End If
                                     End If
-                                    Dim test_me_too = parentNode.ChildNodes.Item(i).ChildNodes.Item(j).Name.ToString
 
                                     ' Each "event" element produces its own row. The decrypted
                                     ' used_me_to and in_the_case_of values are repeated in columns
@@ -179,7 +177,7 @@ Partial Public Class osm_general1
                                         ' left out of the header row.
                                         If intValue = (-1) Then
                                             Dim rowObjectArray = New Object() {myValue, myValue2, myValue3, myValue4, myValue5, myValue6, myValue7, myValue8, myValue9, myValue10, myValue11, myValue12, myValue13, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
-                                            Dim index As Integer = frm_Data.o_event_list.Rows.Add(rowObjectArray)
+                                            frm_Data.o_event_list.Rows.Add(rowObjectArray)
                                             intValue = 0
                                         End If
                                         ' Clears the event fields listed here so one event's
@@ -227,7 +225,7 @@ Partial Public Class osm_general1
                                         ' 20 and event_repeats to index 21, with myValue19 after
                                         ' them at index 22. All other columns are empty strings.
                                         Dim rowObjectArray1 = New Object() {myValue, myValue2, "", "", "", "", "", "", "", "", "", "", "", "", "", myValue14, myValue15, myValue16, myValue17, myValue18, myValue20, myValue21, myValue19, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
-                                        Dim index1 As Integer = frm_Data.o_event_list.Rows.Add(rowObjectArray1)
+                                        frm_Data.o_event_list.Rows.Add(rowObjectArray1)
                                     End If
                                     ' Each "condition" element produces its own row, keyed by the
                                     ' same two decrypted rule values as the event rows.
@@ -236,7 +234,7 @@ Partial Public Class osm_general1
                                         ' is a condition rather than an event.
                                         If intValue = (-1) Then
                                             Dim rowObjectArray = New Object() {myValue, myValue2, myValue3, myValue4, myValue5, myValue6, myValue7, myValue8, myValue9, myValue10, myValue11, myValue12, myValue13, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
-                                            Dim index As Integer = frm_Data.o_event_list.Rows.Add(rowObjectArray)
+                                            frm_Data.o_event_list.Rows.Add(rowObjectArray)
                                             intValue = 0
                                         End If
                                         ' Clears the condition fields listed here before each

@@ -35,7 +35,7 @@ Partial Public Class osm_general1
                 ddl_item_text = ddl_number & " " & "Seconds"
 
                 'add item to dropdown
-                Dim result As Integer = ddl.Items.Add(ddl_item_text)
+                ddl.Items.Add(ddl_item_text)
 
                 ' The string is compared with a number, so the item is selected only when the text
                 ' holds exactly this number of seconds.
@@ -65,7 +65,7 @@ Partial Public Class osm_general1
             'add another item for now much text for each mathematic value gets created automatically
             ddl_item_text = "one Minute"
             'add item to dropdown
-            Dim result As Integer = ddl.Items.Add("one Minute")
+            ddl.Items.Add("one Minute")
             ' 60 seconds matches the "one Minute" item because the minute loop starts at 2.
             If scan_delay = 60 Then
                 ddl.Text = ddl_item_text
@@ -76,7 +76,7 @@ Partial Public Class osm_general1
                 ddl_item_text = ddl_div_number & " " & "Minutes"
 
                 'add item to dropdown
-                Dim loop_result As Integer = ddl.Items.Add(ddl_item_text)
+                ddl.Items.Add(ddl_item_text)
 
                 If scan_delay = ddl_div_number * 60 Then
                     ddl.Text = ddl_item_text
@@ -104,7 +104,7 @@ Partial Public Class osm_general1
             'add another item for now much text for each mathematic value gets created automatically
             ddl_item_text = "one Hour"
             'add item to dropdown
-            Dim result As Integer = ddl.Items.Add("one Hour")
+            ddl.Items.Add("one Hour")
             ' 3600 seconds matches the "one Hour" item because the hour loop starts at 2.
             If scan_delay = 3600 Then
                 ddl.Text = ddl_item_text
@@ -115,7 +115,7 @@ Partial Public Class osm_general1
                 ddl_item_text = ddl_div_number & " " & "Hours"
 
                 'add item to dropdown
-                Dim loop_result As Integer = ddl.Items.Add(ddl_item_text)
+                ddl.Items.Add(ddl_item_text)
 
                 If scan_delay = ddl_div_number * 3600 Then
                     ddl.Text = ddl_item_text
