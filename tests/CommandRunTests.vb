@@ -1,6 +1,6 @@
 ''' <summary>
-''' Jobs 8, 9 and 11, behind the licence, with the YoLink cloud stand-in running: TEST, Get Status
-''' and the command line.
+''' Behind the licence, with the YoLink cloud stand-in running: TEST, Get Status and the command
+''' line.
 ''' </summary>
 Public Class CommandRunTests
     Private Shared Sub PickDevice(ByVal main As frm_Main, ByVal name As String, ByVal model As String, ByVal serial As String, ByVal deviceClass As String, ByVal command As String)

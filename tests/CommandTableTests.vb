@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 5, behind the licence: the command table PrinoFen.XML and the choices it drives.
+''' Behind the licence: the command table PrinoFen.XML and the choices it drives.
 ''' </summary>
 Public Class CommandTableTests
     <Fact>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 6 and 7, behind the licence: the saved device list (Devices.xml) and COPY.
+''' Behind the licence: the saved device list (Devices.xml) and COPY.
 ''' </summary>
 Public Class DeviceListTests
     Private Shared Function Names(ByVal main As frm_Main) As String()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 10: Download commands fetches PrinoFen.XML from the downloads location (the stand-in, through
+''' Download commands fetches PrinoFen.XML from the downloads location (the stand-in, through
 ''' TELLENO_DOWNLOADS_URI) and reads it again; once the licence has expired nothing is fetched.
 ''' </summary>
 Public Class DownloadTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 2, 3 and 4: the Help menu, the licence dialog and the About dialog (no licence needed).
+''' The Help menu, the licence dialog and the About dialog (no licence needed).
 ''' </summary>
 Public Class HelpMenuTests
     ' The web pages and User-Guide.pdf go to Process.Start, which finds no browser or viewer here and

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Job 1: the program's own start, without a licence, and the connection strings that its version
-''' check reads.
+''' The program's own start, without a licence, and the connection strings that its version check
+''' reads.
 ''' </summary>
 Public Class StartTests
     <Fact>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The stored files of osm_general1 that no window job reaches: the action table (ACTIONS.xml into
+''' The stored files of osm_general1 that no window reaches: the action table (ACTIONS.xml into
 ''' o_event_list, saved as device_file.xml), its record lookup, the last-good copies and the HTTP
 ''' status check.
 ''' </summary>

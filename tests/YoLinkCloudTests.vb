@@ -1,6 +1,6 @@
 ''' <summary>
-''' Job 12: osm_YoLink and ApiClient against the YoLink cloud stand-in (tests/run.sh starts it and
-''' points YOLINK_API_URI at it). Each device-type label reads its device through its own request.
+''' osm_YoLink and ApiClient against the YoLink cloud stand-in (tests/run.sh starts it and points
+''' YOLINK_API_URI at it). Each device-type label reads its device through its own request.
 ''' </summary>
 Public Class YoLinkCloudTests
     Private Shared Function ReadStatus(ByVal serial As String, ByVal label As String) As String
